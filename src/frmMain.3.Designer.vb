@@ -1,0 +1,55 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chbLinkUnderlineText As System.Windows.Forms.CheckBox
+    Friend WithEvents chbFeatureUnderlineText As System.Windows.Forms.CheckBox
+    Friend WithEvents mnuReverseLink As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grpBitmap As System.Windows.Forms.GroupBox
+    Friend WithEvents grpShape As System.Windows.Forms.GroupBox
+    Friend WithEvents lblArrow As System.Windows.Forms.Label
+    Friend WithEvents cboFeatureLineType As System.Windows.Forms.ComboBox
+    Friend WithEvents lblFeatureLineType As System.Windows.Forms.Label
+    Friend WithEvents lblFeatureHeight As System.Windows.Forms.Label
+    Friend WithEvents numFeatureHeight As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblFeatureWidth As System.Windows.Forms.Label
+    Friend WithEvents numFeatureWidth As System.Windows.Forms.NumericUpDown
+    Friend WithEvents tabShow As System.Windows.Forms.TabPage
+    Friend WithEvents clbShow As System.Windows.Forms.CheckedListBox
+    Friend WithEvents tbrGraphZoom As System.Windows.Forms.TrackBar
+    Friend WithEvents lblMiniGraphZoom As System.Windows.Forms.Label
+    Friend WithEvents tlsbtnUndo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents numRotation As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblRotation As System.Windows.Forms.Label
+    Friend WithEvents mnuCopyImageToClipboard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tabWeightings As System.Windows.Forms.TabPage
+    Friend WithEvents lblMSF0 As System.Windows.Forms.Label
+    Friend WithEvents tbrMSF0 As System.Windows.Forms.TrackBar
+    Friend WithEvents chbIncludeREF As System.Windows.Forms.CheckBox
+    Friend WithEvents numRouteTypeWidth As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblRouteTypeWidth As System.Windows.Forms.Label
+    Friend WithEvents chbIDVerticalFeature As System.Windows.Forms.CheckBox
+    Friend WithEvents mnuStretchNetworkInRectanglex125 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsbtnTableView As System.Windows.Forms.ToolStripButton
+    Friend WithEvents numMinVisDescLinkLen As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblMinVisDescLinkLen As System.Windows.Forms.Label
+    Friend WithEvents mnuCopyAssessmentToOtherPeriods As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents numGlobalFeatureTransparency As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblGlobalTransparency As System.Windows.Forms.Label
+    Friend WithEvents mnuCopyTableToClipboard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsbtnPostAssessment As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlsbtnDeleteAssessments As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlsbtnOptionsSummary As System.Windows.Forms.ToolStripButton
+    Friend WithEvents grpGraphicOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents btnBgdColor As System.Windows.Forms.Button
+    Friend WithEvents cboFeatureShape As System.Windows.Forms.ComboBox
+    Friend WithEvents lblShape As System.Windows.Forms.Label
+    Friend WithEvents dlgColor As System.Windows.Forms.ColorDialog
+    Friend WithEvents tabEdit As System.Windows.Forms.TabPage
+    Friend WithEvents chbDropDownLists As System.Windows.Forms.CheckBox
+    Friend WithEvents chbUndo As System.Windows.Forms.CheckBox
+    Friend WithEvents chbHideBlankAssessments As System.Windows.Forms.CheckBox
+    Friend WithEvents mnuCopyWholeMapToClipboard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsbtnConfig As System.Windows.Forms.ToolStripButton
+    Friend WithEvents numArrowLength As System.Windows.Forms.NumericUpDown
+End Class

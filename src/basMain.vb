@@ -56,12 +56,12 @@ Module basMain
     End Enum
 
     Public Enum Tool
-        EditNetwork
+        Modify
         AddLink
-        Gap
+        Gaps
         Score
-        Assessments
-        PostAssessments
+        Assessment
+        PostAssessment
         TableView
         ThruputView
         CropSelect
@@ -256,11 +256,14 @@ Module basMain
             Links = New clsLinks
             Features = New clsFeatures
 
-            Project = New clsProject
             ' Restoring an undo snapshot keeps the undo history and the current file name.
+            Dim keptFileName As String = Project.FileName
+            Project = New clsProject
             If Not undofile Then
                 Undos = New clsUndo
                 Project.FileName = IO.Path.GetFileNameWithoutExtension(openFileName)
+            Else
+                Project.FileName = keptFileName
             End If
 
             Config.CheckDefaultChanges(openFileName)
@@ -294,7 +297,7 @@ Module basMain
             Case VersionStatus.current : res &= "current)"
             Case VersionStatus.old : res &= "not current)"
         End Select
-        Return "SmartRoads CALNETIX v" & CALNETIX_VERSION
+        Return "SmartRoads CALNETIX v" & CALNETIX_VERSION & res
     End Function
 
     Public Sub CleanUpData()

@@ -127,10 +127,10 @@ Public Class clsConfig
     ''' <summary>
     ''' Returns the prebuilt icon for a mode. assesstype selects the first or second mode set.
     ''' </summary>
-    Default Public ReadOnly Property ModeIconImage(ByVal mode As Integer, Optional ByVal assesstype As Integer = 0) As Image
+    Default Public ReadOnly Property MODEImages(ByVal mode As Integer, Optional ByVal assesstype As Integer = 0) As Image
         Get
             Select Case assesstype
-                Case DataType.TWO
+                Case AssessmentType.Liveability
                     ' The second set of modes sits 7 places after the first (6 + 1). The same
                     ' offset is used in ModeDesc, ModeShortDesc, ModeValue, LoadModeImages and the
                     ' cboModeIcon names, and all of them must change together.
@@ -250,13 +250,13 @@ Public Class clsConfig
             Dim tempIdx As Integer
             For i = 0 To 1
                 For j As Integer = 0 To 6
-                    If i = DataType.TWO Then
+                    If i = AssessmentType.Liveability Then
                         k = 6 + j + 1
                     Else
                         k = j
                     End If
                     ' Controls are named cboModeIcon0 to 6 for the first set, and 7 to 13 for
-                    ' DataType.TWO.
+                    ' AssessmentType.Liveability.
                     With CType(GetControlByName(frmConfig.grpModes, "cboModeIcon" & k), ComboBox)
                         .Items.Clear()
                         For tempIdx = 0 To 11
@@ -296,7 +296,7 @@ Public Class clsConfig
                     .cboREFPeriod.Items.Add(PeriodList(i))
                 Next
             End With
-            Links(True) = ""
+            Links.CurrentKey(True) = ""
 
             ' The drawing and legend are redrawn so the new names appear.
             Draw.Main(.picMain, CurrentOptions)
@@ -1087,7 +1087,7 @@ Public Class clsConfig
     ''' </summary>
     Public Function ModeDesc(ByVal index As Integer, Optional ByVal assesstype As Integer = 0) As String
         Select Case assesstype
-            Case DataType.TWO
+            Case AssessmentType.Liveability
                 Return MODEList(index + 6 + 1)
             Case Else
                 Return MODEList(index)
@@ -1095,7 +1095,7 @@ Public Class clsConfig
     End Function
     Public Function ModeShortDesc(ByVal index As Integer, Optional ByVal assesstype As Integer = 0) As String
         Select Case assesstype
-            Case DataType.TWO
+            Case AssessmentType.Liveability
                 Return MODEShortList.Item(index + 6 + 1)
             Case Else
                 Return MODEShortList.Item(index)
@@ -1175,7 +1175,7 @@ Public Class clsConfig
         For assessType = 0 To 1
             For idx = 0 To 6
                 Dim modeidx As Integer
-                If assessType = DataType.TWO Then
+                If assessType = AssessmentType.Liveability Then
                     modeidx = (assessType * 6) + idx + 1
                 Else
                     modeidx = idx

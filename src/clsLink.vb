@@ -16,18 +16,24 @@ Public Class clsLink
     Public Intersection2 As String
     Private p_Location1 As Point
     ''' <summary>
-    ''' The end locations are read-only here. They are kept apart from Location.
+    ''' The end locations are kept apart from Location.
     ''' </summary>
-    Public ReadOnly Property Location1() As Point
+    Public Property Location1() As Point
         Get
             Return p_Location1
         End Get
+        Set(ByVal value As Point)
+            p_Location1 = value
+        End Set
     End Property
     Private p_Location2 As Point
-    Public ReadOnly Property Location2() As Point
+    Public Property Location2() As Point
         Get
             Return p_Location2
         End Get
+        Set(ByVal value As Point)
+            p_Location2 = value
+        End Set
     End Property
     Private p_Location As Point
     Public Property Location() As Point

@@ -463,9 +463,9 @@ Public Class clsLinks
     Public Function GetLinkDescription(ByVal key As String) As String
         ' Get a short description of a link that may have just an ID and link attributes
         Dim linkDescription As String = ""
-        If CurrentOptions.ShowIncluded(ShowInfo.LINKID, True) Then linkDescription = p_Links(key).ID
+        If CurrentOptions.ShowIncluded(ShowFeature.Link_Description, True) Then linkDescription = p_Links(key).ID
         Dim attributeDescription As String = ""
-        If CurrentOptions.ShowIncluded(ShowInfo.LINKATTRIBUTE, True) Then
+        If CurrentOptions.ShowIncluded(ShowFeature.Link_Attributes, True) Then
             attributeDescription = GetLinkAttributeDescription(key, False, True, True)
             If attributeDescription <> "" Then linkDescription += " (" + attributeDescription + ")"
         End If
@@ -1027,7 +1027,7 @@ Public Class clsLinks
     Public Function GetLinkRP(ByVal LinkKey As String, ByVal level As Integer, ByVal period As Integer, ByVal mode As Integer, ByVal direction As Integer, ByVal options As clsOptions, ByVal checkThruLink As Boolean) As Integer
         ' Score types other than 2, 4, 5, 6 and 7 always use the level 2 rules, and the thru-link
         ' check below then sees level 2 as well.
-        Select Case options.CALNETIX_OptionScoreType(True)
+        Select Case options.CurrentTool(True)
             Case 2, 4, 5, 6, 7
             Case Else
                 level = 2
@@ -1755,7 +1755,7 @@ Public Class clsLinks
         Dim change As String
         Dim confidence As String
         Dim losPost As String
-        If options.CALNETIX_OptionScoreType(True) = 5 Or forcePostScores Then
+        If options.CurrentTool(True) = 5 Or forcePostScores Then
             change = assess.LOSChange_post
             confidence = assess.Confidence_post
             losPost = assess.LOS_post
@@ -2016,7 +2016,7 @@ Public Class clsLinks
                 options.CALNETIX_Mode = a.Mode
                 options.CALNETIX_Period = a.Period
                 Dim m As clsAssessment = basMain.Links.Assessment(s1, options)
-                If options.CALNETIX_OptionScoreType(True) = 5 Then
+                If options.CurrentTool(True) = 5 Then
                     BestScore += m.BestScore_post
                     WorstScore += m.WorstScore_post
                 Else

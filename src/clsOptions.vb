@@ -39,6 +39,25 @@ Public Class clsOptions
 
     Public VersionStatus As Integer = 0
 
+    ''' <summary>
+    ''' Set False after start-up and after a file is opened; nothing reads it in this version.
+    ''' </summary>
+    Public Current As Boolean
+
+    ''' <summary>
+    ''' Toggled by F3; not saved and not cloned.
+    ''' </summary>
+    Public Linemarking As basConstants.LineMarkingType = basConstants.LineMarkingType.None
+
+    ''' <summary>
+    ''' The number of display items (basMain.ShowFeature 0 to 15); the mode items follow them.
+    ''' </summary>
+    Public ReadOnly Property DisplayItems() As Integer
+        Get
+            Return ShowFeature.Modes + 1
+        End Get
+    End Property
+
     '--------constructor-----------
     Sub New()
         ' Six entries each make indexes 0 to 5 valid before Reset or Load runs.

@@ -593,7 +593,7 @@ Partial Public Class frmConfig
                 ' Files are written to the process's current working directory and named after the
                 ' mode, for example "<mode>_1.bmp".
                 WritePath = IO.Directory.GetCurrentDirectory & "\" & Config.MODEList(s) & "_1" & ".bmp"
-                b = Config.MODEImages(s, k)
+                b = Config.MODEImages(j, k)
                 b.Save(WritePath)
             Next
         Next

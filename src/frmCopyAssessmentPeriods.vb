@@ -29,7 +29,7 @@ Public Class frmCopyAssessmentPeriods
         Dim fc As clsAssessment
 
         ' Create collection of eligible assessments to copy from
-        For Each assess In basMain.Links.Item(basMain.Links.Index(True)).AssessmentList
+        For Each assess In basMain.Links.Item(basMain.Links.CurrentKey(True)).AssessmentList
             ok = True
 
             If assess.OptionNum <> basMain.CurrentOptions.CALNETIX_Option Then ok = False
@@ -73,8 +73,8 @@ Public Class frmCopyAssessmentPeriods
                     If i <> basMain.CurrentOptions.CALNETIX_Period Then
                         ' Copy assessment into other period
                         strKey = ""
-                        ca = basMain.Links.GetMatchingAssessment(basMain.Links.Index(True), from_assess.Key, from_assess.OptionNum, from_assess.AssessmentType, from_assess.Level, i, from_assess.LinkDirection, from_assess.Mode, strKey)
-                        fc = basMain.Links.Item(basMain.Links.Index(True)).Assessment(strKey)
+                        ca = basMain.Links.GetMatchingAssessment(basMain.Links.CurrentKey(True), from_assess.Key, from_assess.OptionNum, from_assess.AssessmentType, from_assess.Level, i, from_assess.LinkDirection, from_assess.Mode, strKey)
+                        fc = basMain.Links.Item(basMain.Links.CurrentKey(True)).Assessment(strKey)
                         ' Update data
                         For Each s As String In clbData.CheckedItems
                             dataItem = s
@@ -101,7 +101,6 @@ Public Class frmCopyAssessmentPeriods
                                     fc.CommentsC = aclone.CommentsC
                             End Select
                         Next
-                        fc.dummy = ca.dummy ' just to save the assessment
                         ca = Nothing
                     End If
                 Next i

@@ -2,9 +2,6 @@ Imports System
 Imports System.IO
 Imports System.Drawing.Printing
 Imports CALNETIX.Draw
-Imports CALNETIX.Calculations.Constants
-Imports CALNETIX.Support.ClassExtensions
-Imports CALNETIX.Support.EnumExtensions
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -130,7 +127,7 @@ Partial Public Class frmMain
         If k <> "" Then
             Links.AddTemp(Intersections.Item(k).Key, Intersections.Item(k).Location)
             ' The state moves to AddLink2 only when the link has a start intersection.
-            CurrentOptions.CurrentState(True) = State.AddLink2
+            CurrentOptions.CurrentTool(True) = Tool.AddLink
         End If
         basDraw.Main(picMain, CurrentOptions)
     End Sub
@@ -178,7 +175,7 @@ Partial Public Class frmMain
         Undos.Add("Delete Network In Rectangle")
         ' The undo point is taken now, while the deletion itself happens later once the rectangle
         ' is complete. RectStartloc holds the rectangle's first corner.
-        CurrentOptions.CurrentState(True) = State.DeleteRectangle
+        CurrentOptions.CurrentTool(True) = Tool.DeleteSelect
         RectStartloc = SelectedLoc
     End Sub
 

@@ -69,8 +69,8 @@ Partial Public Class frmMain
             .FileName = ""
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Call basMain.OpenFile(.FileName, False, False)
-                ' After a file is opened, the view returns to Modify (period 0).
-                basMain.CurrentOptions.CALNETIX_Period = 0
+                ' After a file is opened, the view returns to Modify (view 0).
+                basMain.CurrentOptions.CurrentTool = 0
             End If
         End With
     End Sub
@@ -98,8 +98,8 @@ Partial Public Class frmMain
 
     Private Sub dgvEdit_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvEdit.CellEnter
         'Force all CELLS THAT HAVE A RESET HEIGHT
-        If basMain.CurrentOptions.CALNETIX_Period = 6 Then
-            ' Table view (period 6) can hold several rows enlarged for comment editing. Any row
+        If basMain.CurrentOptions.CurrentTool = 6 Then
+            ' Table view (view 6) can hold several rows enlarged for comment editing. Any row
             ' taller than 41 returns to the standard 17.
             Dim dgvRow As DataGridViewRow
             For Each dgvRow In dgvEdit.Rows
@@ -278,7 +278,7 @@ Partial Public Class frmMain
                 Select Case True
                     ' Outside table view the grid normally has no scrollbar. A 100-high row needs
                     ' one, and CellEnter removes it again.
-                    Case basMain.CurrentOptions.CALNETIX_Period <> 6
+                    Case basMain.CurrentOptions.CurrentTool <> 6
                         dgvEdit.ScrollBars = Windows.Forms.ScrollBars.Vertical
                 End Select
                 With dgvEdit.Columns("CommentsA")
@@ -296,7 +296,7 @@ Partial Public Class frmMain
             End If
         Else
             dgvEdit.CurrentRow.Height = 17
-            If basMain.CurrentOptions.CALNETIX_Period <> 6 Then
+            If basMain.CurrentOptions.CurrentTool <> 6 Then
                 dgvEdit.ScrollBars = Windows.Forms.ScrollBars.None
             End If
         End If
@@ -403,7 +403,7 @@ Partial Public Class frmMain
                 If basMain.CurrentOptions.CALNETIX_Type = 0 Then
                     ' Copying to other periods is offered only for type 0, in the Assessment (4)
                     ' or Post Assessment (5) view, with a link selected.
-                    If basMain.CurrentOptions.CALNETIX_Period = 4 Or basMain.CurrentOptions.CALNETIX_Period = 5 Then
+                    If basMain.CurrentOptions.CurrentTool = 4 Or basMain.CurrentOptions.CurrentTool = 5 Then
                         If basMain.Links.CurrentKey <> "" Then
                             mnuCopyAssessmentToOtherPeriods.Enabled = True
                             mnuCopyAssessmentToOtherPeriods.Visible = True
@@ -411,8 +411,8 @@ Partial Public Class frmMain
                     End If
                 End If
                 Select Case True
-                    ' Editing items appear only in Modify view (period 0).
-                    Case basMain.CurrentOptions.CALNETIX_Period = 0
+                    ' Editing items appear only in Modify view (view 0).
+                    Case basMain.CurrentOptions.CurrentTool = 0
                         Dim bAdd As Boolean = True
                         '--------------------------------------------------- Add Feature
                         If basMain.Intersections.SetCurrent(SelectedLoc.X, SelectedLoc.Y) <> "" Then bAdd = False
@@ -471,8 +471,8 @@ Partial Public Class frmMain
                         mnuDeleteNetworkInRectangle.Visible = True
                         mnuCropNetworkToRectangle.Enabled = True
                         mnuCropNetworkToRectangle.Visible = True
-                        mnuCropNetworkToRectangle.Enabled = True
-                        mnuCropNetworkToRectangle.Visible = True
+                        mnuCropNetworkToViewArea.Enabled = True
+                        mnuCropNetworkToViewArea.Visible = True
                 End Select
                 mnuCopyImageToClipboard.Enabled = True
                 mnuCopyImageToClipboard.Visible = True
@@ -517,29 +517,29 @@ Partial Public Class frmMain
 
 #Region "CALNETIX View Toolbar" '===========================================================================================================
     Private Sub tlsbtnAssessment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnAssessment.Click
-        ' Period codes used by these buttons: 0 Modify, 2 Gaps, 4 Assessment, 5 Post Assessment, 6
+        ' View (basMain.Tool) values set by these buttons: 0 Modify, 2 Gaps, 4 Assessment, 5 Post Assessment, 6
         ' Table, 7 Thruput.
-        basMain.CurrentOptions.CALNETIX_Period = 4
+        basMain.CurrentOptions.CurrentTool = 4
     End Sub
 
     Private Sub tlsbtnPostAssessment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnPostAssessment.Click
-        basMain.CurrentOptions.CALNETIX_Period = 5
+        basMain.CurrentOptions.CurrentTool = 5
     End Sub
 
     Private Sub tlsbtnGaps_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnGaps.Click
-        basMain.CurrentOptions.CALNETIX_Period = 2
+        basMain.CurrentOptions.CurrentTool = 2
     End Sub
 
     Private Sub tlsbtnModify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnModify.Click
-        basMain.CurrentOptions.CALNETIX_Period = 0
+        basMain.CurrentOptions.CurrentTool = 0
     End Sub
 
     Private Sub tlsbtnTableView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnTableView.Click
-        basMain.CurrentOptions.CALNETIX_Period = 6
+        basMain.CurrentOptions.CurrentTool = 6
     End Sub
 
     Private Sub tlsbtnThruputView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnThruputView.Click
-        basMain.CurrentOptions.CALNETIX_Period = 7
+        basMain.CurrentOptions.CurrentTool = 7
     End Sub
 
     Private Sub tlsbtnUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnUndo.Click

@@ -40,7 +40,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub mnuStretchNetworkInRectanglex125_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuStretchNetworkInRectanglex125.Click
         Undos.Add("Stretch Network in rectangle")
-        CurrentOptions.SelectLocDesc(True) = eSelectLocDesc.StretchNetwork
+        CurrentOptions.CurrentTool = Tool.StretchSelect
         ' The rectangle is anchored at the last selected point.
         RectStartloc = SelectedLoc
     End Sub
@@ -70,7 +70,7 @@ Partial Public Class frmMain
         Undos.Add("Crop Network to rectangle")
 
 
-        CurrentOptions.SelectLocDesc(True) = eSelectLocDesc.ClipNetwork
+        CurrentOptions.CurrentTool = Tool.CropSelect
         RectStartloc = SelectedLoc
 
     End Sub
@@ -111,7 +111,7 @@ Partial Public Class frmMain
 
         ' Every mode other than Base and SubBase, including Intersection and Level1, drops back to
         ' SupBase on a level change.
-        If CurrentOptions.SelectLocDesc(True) <> eSelectLocDesc.Base And CurrentOptions.SelectLocDesc(True) <> eSelectLocDesc.SubBase Then CurrentOptions.SelectLocDesc(True) = eSelectLocDesc.SupBase
+        If CurrentOptions.CurrentTool <> Tool.TableView And CurrentOptions.CurrentTool <> Tool.PostAssessment Then CurrentOptions.CurrentTool = Tool.Assessment
 
         UpdateLayout()
     End Sub
@@ -124,15 +124,15 @@ Partial Public Class frmMain
 
             ' Option 0 belongs to the Level1 view and any higher option leaves it. Intersection
             ' and Subnetwork are left unchanged.
-            Select Case CurrentOptions.SelectLocDesc(True)
+            Select Case CurrentOptions.CurrentTool
 
-                Case eSelectLocDesc.SupBase, eSelectLocDesc.SubBase, eSelectLocDesc.Base
+                Case Tool.Assessment, Tool.PostAssessment, Tool.TableView
                     If CurrentOptions.CALNETIX_Option = 0 Then
-                        CurrentOptions.SelectLocDesc(True) = eSelectLocDesc.Level1
+                        CurrentOptions.CurrentTool = Tool.Gaps
                     End If
-                Case eSelectLocDesc.Level1
+                Case Tool.Gaps
                     If CurrentOptions.CALNETIX_Option > 0 Then
-                        CurrentOptions.SelectLocDesc(True) = eSelectLocDesc.SupBase
+                        CurrentOptions.CurrentTool = Tool.Assessment
                     End If
             End Select
 
@@ -389,8 +389,8 @@ Partial Public Class frmMain
             grpFeature.Top = 0
         End If
 
-        Select Case CurrentOptions.SelectLocDesc(True)
-            Case eSelectLocDesc.SupBase, eSelectLocDesc.SubBase
+        Select Case CurrentOptions.CurrentTool
+            Case Tool.Assessment, Tool.PostAssessment
 
                 grpIntersection.Visible = False
                 grpLink.Visible = False
@@ -425,7 +425,7 @@ Partial Public Class frmMain
                 btnPrevPage.Visible = False
                 btnNextPage.Visible = False
 
-            Case eSelectLocDesc.Level1, eSelectLocDesc.Subnetwork
+            Case Tool.Gaps, Tool.ThruputView
                 grpIntersection.Visible = False
                 grpLink.Visible = False
                 grpFeature.Visible = False
@@ -448,7 +448,7 @@ Partial Public Class frmMain
 
                 btnPrevPage.Visible = False
                 btnNextPage.Visible = False
-            Case eSelectLocDesc.Base
+            Case Tool.TableView
                 grpIntersection.Visible = False
                 grpLink.Visible = False
                 grpFeature.Visible = False
@@ -484,7 +484,7 @@ Partial Public Class frmMain
 
                 LoadOptionsList(Me.tlscboOption)
                 tlscboOption.Visible = True
-            Case eSelectLocDesc.Intersection
+            Case Tool.Modify
                 If Intersections.CurrentKey <> "" Then grpIntersection.Visible = True Else grpIntersection.Visible = False
                 If Links.CurrentKey(True) <> "" Then grpLink.Visible = True Else grpLink.Visible = False
                 If Features.CurrentKey <> "" Then grpFeature.Visible = True Else grpFeature.Visible = False
@@ -511,7 +511,7 @@ Partial Public Class frmMain
                 btnNextPage.Visible = False
         End Select
 
-        If CurrentOptions.SelectLocDesc(True) <> eSelectLocDesc.Base Then
+        If CurrentOptions.CurrentTool <> Tool.TableView Then
             ' The Base view leaves the splitter at full height. Any other view resets it once it
             ' is past halfway, for example a distance of 800 in an 800-high container, so the map
             ' becomes visible again.
@@ -528,10 +528,10 @@ Partial Public Class frmMain
         SummaryTotalGraphs(CurrentOptions)
         Call Draw.basDraw.Legend(CurrentOptions)
 
-        Select Case CurrentOptions.SelectLocDesc(True)
-            Case Is = eSelectLocDesc.Intersection, eSelectLocDesc.Level1, eSelectLocDesc.SupBase, eSelectLocDesc.SubBase, eSelectLocDesc.Subnetwork
+        Select Case CurrentOptions.CurrentTool
+            Case Is = Tool.Modify, Tool.Gaps, Tool.Assessment, Tool.PostAssessment, Tool.ThruputView
                 LoadAssessments(updateTableColumns, True)
-            Case eSelectLocDesc.Base
+            Case Tool.TableView
                 LoadAssessments(updateTableColumns, True)
         End Select
 
@@ -587,24 +587,24 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub UpdateDisplayOptions()
-        Select Case CurrentOptions.SelectLocDesc(True)
-            Case eSelectLocDesc.Intersection
+        Select Case CurrentOptions.CurrentTool
+            Case Tool.Modify
                 For Each ctl As Control In tabDisplay.Controls
                     ctl.Visible = False
                 Next ctl
 
-            Case Is = eSelectLocDesc.SupBase, eSelectLocDesc.SubBase
+            Case Is = Tool.Assessment, Tool.PostAssessment
                 For Each ctl As Control In tabDisplay.Controls
                     ctl.Visible = True
                 Next ctl
-            Case eSelectLocDesc.Level1, eSelectLocDesc.Subnetwork
+            Case Tool.Gaps, Tool.ThruputView
                 For Each ctl As Control In tabDisplay.Controls
                     ctl.Visible = True
                 Next ctl
                 ' The Level1 and Subnetwork views always run at level 2, on every layout pass.
                 SetLevel(2)
                 chbSumModes.Visible = False
-            Case eSelectLocDesc.Base
+            Case Tool.TableView
                 For Each ctl As Control In tabDisplay.Controls
                     ctl.Visible = True
                 Next ctl

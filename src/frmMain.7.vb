@@ -1,4 +1,3 @@
-Imports CALNETIX.clsIO
 Imports CALNETIX.basMain
 Imports System.ComponentModel
 Partial Public Class frmMain
@@ -45,7 +44,7 @@ Partial Public Class frmMain
         dgvEdit.DefaultCellStyle.BackColor = Color.White
         ' View 6 is the paged table of every intersection. It scrolls and titles the window with
         ' the option, period and level; other views run without scroll bars.
-        If preferences(clsOptions.Field.TableView) = 6 Then
+        If preferences.CurrentTool = 6 Then
             dgvEdit.ScrollBars = ScrollBars.Both
             Me.Text = "Table View for " & GetOptionDesc(CurrentOptions.CALNETIX_Option)
             Me.Text &= " / " & Config.PeriodList(CurrentOptions.CALNETIX_Period)
@@ -116,10 +115,10 @@ Partial Public Class frmMain
             End If
         End If
 
-        If preferences(clsOptions.Field.TableView) = 6 Then
+        If preferences.CurrentTool = 6 Then
             dgvEdit.TopLeftHeaderCell.Value = ""
         Else
-            dgvEdit.TopLeftHeaderCell.Value = basMain.Links.GetApproachDescription(basMain.Links(), basMain.Links.Direction)
+            dgvEdit.TopLeftHeaderCell.Value = basMain.Links.GetApproachDescription(basMain.Links.CurrentKey, basMain.Links.Direction)
             dgvEdit.TopLeftHeaderCell.Style.WrapMode = DataGridViewTriState.False
             ' Matches the 17-pixel height given to each row.
             dgvEdit.ColumnHeadersHeight = 17
@@ -320,7 +319,7 @@ Partial Public Class frmMain
 
             ' Outside table view the grid shows one link. The approach goes in the top-left header
             ' cell and the mode in the row headers, so these descriptive columns are hidden.
-            If preferences(clsOptions.Field.TableView) <> 6 Then
+            If preferences.CurrentTool <> 6 Then
                 dgvEdit.Columns.Item("Intersection").Visible = False
                 dgvEdit.Columns.Item("Period").Visible = False
                 dgvEdit.Columns.Item("Approach").Visible = False
@@ -364,8 +363,8 @@ Partial Public Class frmMain
                     dgvEdit.Columns.Item("ImpactPost").Visible = False
             End Select
 
-            Select Case preferences(clsOptions.Field.TableView)
-                Case 5 'pie/stacked bar chart
+            Select Case preferences.CurrentTool
+                Case 5 'post-implementation
                     dgvEdit.Columns.Item("REF").Visible = False
                     dgvEdit.Columns.Item("RelLOS").Visible = False
                     dgvEdit.Columns.Item("RPF").Visible = False
@@ -374,7 +373,7 @@ Partial Public Class frmMain
                     dgvEdit.Columns.Item("OG").Visible = False
                     dgvEdit.Columns.Item("Worst").Visible = False
                     dgvEdit.Columns.Item("Best").Visible = False
-                Case 4 'Box Heat
+                Case 4 'assessment
                     dgvEdit.Columns.Item("ImpactPost").Visible = False
                     dgvEdit.Columns.Item("ChangePost").Visible = False
                     dgvEdit.Columns.Item("ConfidencePost").Visible = False
@@ -382,7 +381,7 @@ Partial Public Class frmMain
                     dgvEdit.Columns.Item("RelLOS").Visible = False
                     dgvEdit.Columns.Item("WorstPost").Visible = False
                     dgvEdit.Columns.Item("BestPost").Visible = False
-                Case 2 'scoring, pareto
+                Case 2 'gaps
                     dgvEdit.Columns.Item("Impact").Visible = False
                     dgvEdit.Columns.Item("Change").Visible = False
                     dgvEdit.Columns.Item("Confidence").Visible = False
@@ -395,7 +394,7 @@ Partial Public Class frmMain
                     dgvEdit.Columns.Item("LOSPost").Visible = False
                     dgvEdit.Columns.Item("WorstPost").Visible = False
                     dgvEdit.Columns.Item("BestPost").Visible = False
-                Case 7 'targets
+                Case 7 'thruput
                     dgvEdit.Columns.Item("Impact").Visible = False
                     dgvEdit.Columns.Item("Change").Visible = False
                     dgvEdit.Columns.Item("Confidence").Visible = False
@@ -431,7 +430,7 @@ Partial Public Class frmMain
 
         ' Rows are built only when the first link key is non-empty, except in table view, which
         ' lists every intersection.
-        If Not Links(Links.FirstLink) = "" Or preferences(clsOptions.Field.TableView) = 6 Then
+        If Not Links.CurrentKey = "" Or preferences.CurrentTool = 6 Then
 
             ' These are parallel lists: entry i of assessmentKeys is read with entry i of
             ' assessmentOptions. A "sub-total" key is paired with an unused clsOptions so the
@@ -439,7 +438,7 @@ Partial Public Class frmMain
             Dim assessmentKeys As New List(Of String)
             Dim assessmentOptions As New List(Of clsOptions)
 
-            If preferences(clsOptions.Field.TableView) <> 6 Then 'only add all the modes
+            If preferences.CurrentTool <> 6 Then 'only add all the modes
                 ' Outside table view there are six entries, one per mode 0 to 5, all for the first
                 ' link in the current direction.
                 For i2 = 0 To 5
@@ -452,7 +451,7 @@ Partial Public Class frmMain
                     opt.CALNETIX_Type = CurrentOptions.CALNETIX_Type
                     opt.CALNETIX_Period = CurrentOptions.CALNETIX_Period
 
-                    assessmentKeys.Add(Links(Links.FirstLink))
+                    assessmentKeys.Add(Links.CurrentKey)
                     assessmentOptions.Add(opt)
                 Next
             Else 'loop through every intersection
@@ -562,7 +561,7 @@ Partial Public Class frmMain
                             doLoop = True
                         End If
                         If chbHideBlankAssessments.Checked = False Then doLoop = True 'otherwise blank rows with only a mode heading show up when there's scrolling
-                        If preferences(clsOptions.Field.TableView) <> 6 Then doLoop = True
+                        If preferences.CurrentTool <> 6 Then doLoop = True
 
                         ' The count is raised before the page test below, so rows on other pages
                         ' are counted too and the page boundaries come out the same whichever page
@@ -576,7 +575,7 @@ Partial Public Class frmMain
                             i2 = dgvEdit.Rows.Add
                             dgvEdit.Rows(i2).Height = 17
 
-                            If preferences(clsOptions.Field.TableView) <> 6 Then
+                            If preferences.CurrentTool <> 6 Then
                                 ' This relies on the rows outside table view being added one per
                                 ' mode, in order 0 to 5, so that row tmpOption.CALNETIX_Mode is the row
                                 ' for that mode. The mode goes into the row header because the
@@ -591,7 +590,7 @@ Partial Public Class frmMain
                             dgvEdit.Item("Approach", i2).Value = linkApproach
 
                             dgvEdit.Item("Mode", i2).Value = basMain.Config.ModeDesc(tmpOption.CALNETIX_Mode, tmpOption.CALNETIX_Type)
-                            dgvEdit.Item("Attributes", i2).Value = Links.GetLinkAttributeDescription(link_assessment, True)
+                            dgvEdit.Item("Attributes", i2).Value = Links.GetLinkAttributeDescription(link_assessment, True, True, True)
 
                             ' The ThruPut column is created as text. Each row's cell is replaced
                             ' so that, with drop-down lists on, the choices can be loaded for that
@@ -654,7 +653,7 @@ Partial Public Class frmMain
 
             ' tablePageCount ends as the index of the last page, so the grand total row and the
             ' totals update appear only there. Next stays enabled while a later page exists.
-            If preferences(clsOptions.Field.TableView) = 6 Then
+            If preferences.CurrentTool = 6 Then
 
                 If basMain.CurrentOptions.SelectedTablePage = tablePageCount Then
                     AddTableTotalRow("Total")

@@ -39,13 +39,13 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Runs only at CALNETIX level 6. Rows are read top to bottom. Each ordinary row adds into both the
+    ''' Runs only in the table view (Tool.TableView). Rows are read top to bottom. Each ordinary row adds into both the
     ''' running sub-total and the grand total. An "Intersection sub-total" row gets the sums since
     ''' the previous sub-total, and a "Total" row gets everything above it. Total rows must
     ''' therefore come after the rows they sum.
     ''' </summary>
     Private Sub UpdateTableTotals()
-        If CurrentOptions.CALNETIX_Level = 6 Then
+        If CurrentOptions.CurrentTool = Tool.TableView Then
             ' These scratch rows are not in the grid but are shaped like dgvEdit's columns. Their
             ' empty cells convert to 0 on the first sum.
             Dim ITrw As DataGridViewRow = New DataGridViewRow()
@@ -192,9 +192,9 @@ Partial Public Class frmMain
 
         Dim ctr As Integer
         ' The mode items follow the display items and all start unchecked.
-        For ctr = 0 To LINKMODELS - 1
+        For ctr = 0 To MAX_MODES - 1
             clbShow.Items.Add("     Show " & Config.MODEList(ctr), False)
-            CurrentOptions.ShowIncluded(TYPEMODE + ctr, False) = False
+            CurrentOptions.ShowIncluded(CurrentOptions.DisplayItems + ctr, False) = False
         Next ctr
 
         Dim i As Integer

@@ -127,14 +127,19 @@ Partial Public Class frmMain
     ''' </summary>
     Private RectStartloc As Point
     ''' <summary>
-    ''' This flag is Public, so code outside this form can read and change it. It is False until it
-    ''' is set.
+    ''' This flag is Public, so code outside this form can read and change it. It is True from
+    ''' construction (so handlers fired by InitializeComponent skip) until frmMain_Load ends;
+    ''' UpdateLayout also sets it while it refills controls.
     ''' </summary>
-    Public formLoading As Boolean
+    Public formLoading As Boolean = True
     ''' <summary>
     ''' This flag is False until it is assigned.
     ''' </summary>
     Private skip_Check As Boolean
+    ''' <summary>
+    ''' The last text shown in frmToolTip, so the same text is not shown twice.
+    ''' </summary>
+    Private sLastToolTip As String = ""
     ''' <summary>
     ''' This control is declared outside the designer region, with its own type, clsReverseUpDown.
     ''' It is the Y counterpart of numIDDisplayOffsetXInter.

@@ -39,6 +39,16 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost/CALNETIXService.asmx")> _
+        Public ReadOnly Property CALNETIX_WebVersion_CALNETIXService() As String
+            Get
+                Return CType(Me("CALNETIX_WebVersion_CALNETIXService"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

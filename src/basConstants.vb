@@ -1,0 +1,8 @@
+Public Module basConstants
+
+    Public Enum LineMarkingType
+        None
+        WithoutLineMarking
+    End Enum
+
+End Module

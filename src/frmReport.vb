@@ -1234,8 +1234,9 @@ Public Class frmReport
 
 
         docApp.Quit()
-        ' Quitting and releasing the COM object ends the Word process started for this report.
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(docApp)
+        ' Quitting and releasing the COM object ends the Word process started for this report;
+        ' an application that is not a COM object has nothing to release.
+        If System.Runtime.InteropServices.Marshal.IsComObject(docApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(docApp)
 
         Me.Cursor = Cursors.Default
 

@@ -15,6 +15,8 @@ Public Class frmSelectNetwork
 
     Private region1Zoom As New SortedList(Of String, Rectangle)
     Private region2Zoom As New SortedList(Of String, Rectangle)
+    ' The last mouse position over the map, for dragging it.
+    Private MouseLocation As Point
 
     Public Sub New()
         InitializeComponent()
@@ -80,6 +82,18 @@ Public Class frmSelectNetwork
     Private Sub tlsbtnRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnRight.Click
         MapCentre.X += CInt(100 / MapScale)
         DrawMap()
+    End Sub
+
+    ''' <summary>
+    ''' Dragging with the left button pans the map: the point under the mouse follows it.
+    ''' </summary>
+    Private Sub picMap_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+        If e.Button = MouseButtons.Left And MapScale <> 0 Then
+            MapCentre.X -= CInt((e.X - MouseLocation.X) / MapScale)
+            MapCentre.Y -= CInt((e.Y - MouseLocation.Y) / MapScale)
+            DrawMap()
+        End If
+        MouseLocation = e.Location
     End Sub
 
     Private Sub tlscboRegion1Zoom_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlscboRegion1Zoom.SelectedIndexChanged
@@ -194,7 +208,7 @@ Public Class frmSelectNetwork
         Dim NumLeft, NumTop As Integer
         Dim rect As System.Drawing.Rectangle
 
-        ' MapScale stays 0 until a region is chosen, so nothing is drawn before then.
+        ' MapScale stays 0 while there is no network to show (CreateWholeNetworkFile sets it).
         If MapScale = 0 Then
             Exit Sub
         End If
@@ -268,6 +282,207 @@ Public Class frmSelectNetwork
     End Sub
 
     ''' <summary>
+    ''' Reads NFAnetwork.csv (first row = field names, one row per directed road segment) into
+    ''' Intersections and Links, fills the region lists, fits the view to the whole network and
+    ''' saves it as NFAnetwork.calnetix for Import. Link ends closer than ImportMinDistBtnInter
+    ''' (same snapped grid point) share one intersection. A row between the same two intersections
+    ''' as an earlier row, or whose LinkIDOpp names an earlier link, adds to that link; its
+    ''' assessments go to direction 1 when it ends at the link's Intersection2, else direction 0.
+    ''' </summary>
+    Private Sub CreateWholeNetworkFile()
+        Dim parser As New FileIO.TextFieldParser(My.Application.Info.DirectoryPath & "\" & "NFAnetwork.csv")
+        Dim fieldNames(), values() As String
+        Dim required() As String = {Config.ImportStartXFieldName, Config.ImportStartYFieldName, Config.ImportEndXFieldName, Config.ImportEndYFieldName, Config.ImportLinkIDFieldName}
+        Dim idx(4) As Integer ' StartX, StartY, EndX, EndY, LinkID
+        Dim dataIdx(MAX_IMPORTDATA_ROWS) As Integer
+        Dim linkIDOpp, roadName, noAssess, region1, region2 As Integer
+        Dim nodes As New Dictionary(Of String, intersectiontype)
+        Dim pairs As New Dictionary(Of String, String)
+        Dim key1, key2, pairKey, value As String
+        Dim node As intersectiontype
+        Dim aLink As clsLink
+        Dim assess As clsAssessment
+        Dim dir As Integer
+        Dim flipY As Integer = If(Config.ImportFlipYCoord, -1, 1)
+        Dim extent, rect As Rectangle
+
+        MapScale = 0
+        region1Zoom.Clear()
+        region2Zoom.Clear()
+
+        parser.TextFieldType = FileIO.FieldType.Delimited
+        parser.Delimiters = {","}
+        fieldNames = parser.ReadFields()
+        If IsNothing(fieldNames) Then fieldNames = New String() {}
+        For i As Integer = 0 To 4
+            idx(i) = GetNetworkFieldIndex(fieldNames, required(i), True)
+            If idx(i) = -1 Then
+                parser.Close()
+                Exit Sub
+            End If
+        Next
+        linkIDOpp = GetNetworkFieldIndex(fieldNames, Config.ImportLinkIDOppFieldName)
+        roadName = GetNetworkFieldIndex(fieldNames, Config.ImportRoadNameFieldName)
+        noAssess = GetNetworkFieldIndex(fieldNames, Config.ImportNoAssessFieldName)
+        region1 = GetNetworkFieldIndex(fieldNames, Config.ImportRegion1FieldName)
+        region2 = GetNetworkFieldIndex(fieldNames, Config.ImportRegion2FieldName)
+        For i As Integer = 0 To MAX_IMPORTDATA_ROWS
+            dataIdx(i) = GetNetworkFieldIndex(fieldNames, Config.ImportDataFieldNames(i))
+        Next
+
+        While Not parser.EndOfData
+            values = parser.ReadFields()
+            key1 = GetNetworkNode(nodes, New Point(Val(GetNetworkFieldValue(values, idx(0))), flipY * Val(GetNetworkFieldValue(values, idx(1)))))
+            key2 = GetNetworkNode(nodes, New Point(Val(GetNetworkFieldValue(values, idx(2))), flipY * Val(GetNetworkFieldValue(values, idx(3)))))
+            ' A row whose two ends merge into one intersection is dropped.
+            If key1 = key2 Then Continue While
+            pairKey = GetLocationPairKey(nodes(key1).location, nodes(key2).location)
+            value = GetNetworkFieldValue(values, linkIDOpp)
+
+            If pairs.ContainsKey(pairKey) Then
+                aLink = Links.Item(pairs(pairKey))
+            ElseIf value <> "" And Links.List.Contains(value) Then
+                aLink = Links.Item(value)
+            Else
+                aLink = New clsLink
+                aLink.Key = GetNetworkFieldValue(values, idx(4))
+                aLink.ID = GetNetworkFieldValue(values, roadName)
+                aLink.fontSize = 8
+                aLink.Intersection1 = CStr(nodes(key1).id)
+                aLink.Intersection2 = CStr(nodes(key2).id)
+                aLink.Location1 = nodes(key1).location
+                aLink.Location2 = nodes(key2).location
+                aLink.Location = New Point((aLink.Location1.X + aLink.Location2.X) / 2, (aLink.Location1.Y + aLink.Location2.Y) / 2)
+                aLink.Region1 = GetNetworkFieldValue(values, region1)
+                aLink.Region2 = GetNetworkFieldValue(values, region2)
+                If Config.ImportRegion1FieldLength > 0 Then aLink.Region1 = Microsoft.VisualBasic.Left(aLink.Region1, Config.ImportRegion1FieldLength)
+                If Config.ImportRegion2FieldLength > 0 Then aLink.Region2 = Microsoft.VisualBasic.Left(aLink.Region2, Config.ImportRegion2FieldLength)
+                Links.Add(aLink)
+                pairs.Add(pairKey, aLink.Key)
+                For Each key As String In {key1, key2}
+                    node = nodes(key)
+                    node.link_count += 1
+                    nodes(key) = node
+                Next
+
+                rect = Rectangle.FromLTRB(Math.Min(aLink.Location1.X, aLink.Location2.X), Math.Min(aLink.Location1.Y, aLink.Location2.Y), Math.Max(aLink.Location1.X, aLink.Location2.X), Math.Max(aLink.Location1.Y, aLink.Location2.Y))
+                If Links.Count = 1 Then extent = rect Else extent = Rectangle.Union(extent, rect)
+                AddToRegion(region1Zoom, aLink.Region1, rect)
+                AddToRegion(region2Zoom, aLink.Region2, rect)
+            End If
+
+            ' Direction 1 is the approach at Intersection2, where this row's travel arrives.
+            dir = If(CStr(nodes(key2).id) = aLink.Intersection2, 1, 0)
+            Select Case GetNetworkFieldValue(values, noAssess).ToUpper
+                Case "1", "Y", "YES", "T", "TRUE"
+                    aLink.NoAssess(dir) = True
+            End Select
+            AddMatchedAttributes(fieldNames, values, Config.ImportPNFieldNames, Config.ImportPNMatchText, aLink.PrincipalNetworks)
+            AddMatchedAttributes(fieldNames, values, Config.ImportRTFieldNames, Config.ImportRTMatchText, aLink.PriorityRoutes)
+            AddMatchedAttributes(fieldNames, values, Config.ImportPlaceFieldNames, Config.ImportPlaceMatchText, aLink.Places)
+
+            ' Each ImportData field gives a base-case level 2 assessment of its mode and period;
+            ' a thruput and a LOS field of the same mode and period share one assessment.
+            For i As Integer = 0 To MAX_IMPORTDATA_ROWS
+                value = GetNetworkFieldValue(values, dataIdx(i))
+                If Config.ImportDataTypes(i) <> ImportDataType.None And value <> "" Then
+                    assess = New clsAssessment
+                    assess.LinkDirection = dir
+                    assess.Level = 2
+                    assess.OptionNum = 0
+                    assess.Mode = Config.ImportDataModes(i)
+                    assess.Period = Config.ImportDataPeriods(i)
+                    assess.SetKey()
+                    If aLink.AssessmentList.Contains(assess.Key) Then
+                        assess = aLink.Assessment(assess.Key)
+                    Else
+                        aLink.AddAssessment(assess)
+                    End If
+                    If Config.ImportDataTypes(i) = ImportDataType.Thruput Then
+                        assess.ThruPut = value
+                    Else
+                        assess.OptionLOS = value
+                    End If
+                End If
+            Next
+        End While
+        parser.Close()
+
+        ' Only the end points of kept links become intersections.
+        For Each node In nodes.Values
+            If node.link_count > 0 Then Intersections.Add(node.location, 50, CStr(node.id))
+        Next
+        If Config.ImportDefaultPedPriorityPlace >= 0 Then
+            For Each aLink In Links.List
+                If aLink.Places.Count = 0 Then aLink.Places.Add(Config.ImportDefaultPedPriorityPlace)
+            Next
+        End If
+
+        ' The combos are disabled while refilled so their handlers do not run.
+        tlscboRegion1Zoom.Enabled = False
+        tlscboRegion1Zoom.Items.Clear()
+        tlscboRegion1Zoom.Items.AddRange(region1Zoom.Keys.ToArray)
+        tlscboRegion1Zoom.Enabled = True
+        tlscboRegion2Zoom.Enabled = False
+        tlscboRegion2Zoom.Items.Clear()
+        tlscboRegion2Zoom.Items.AddRange(region2Zoom.Keys.ToArray)
+        tlscboRegion2Zoom.Enabled = True
+
+        ' Start with the whole network in view, with a small border.
+        If Links.Count > 0 Then
+            MapCentre = New Point(extent.X + extent.Width / 2, extent.Y + extent.Height / 2)
+            MapScale = Math.Min(picMap.Width / extent.Width, picMap.Height / extent.Height) * 0.9
+        End If
+
+        SaveFile(False, My.Application.Info.DirectoryPath & "\" & "NFAnetwork.calnetix")
+    End Sub
+
+    ''' <summary>
+    ''' Returns the key of the intersection at location, snapped to ImportMinDistBtnInter; a new
+    ''' key makes a new intersection at location.
+    ''' </summary>
+    Private Function GetNetworkNode(ByVal nodes As Dictionary(Of String, intersectiontype), ByVal location As Point) As String
+        Dim key As String = GetLocationKey(location, Config.ImportMinDistBtnInter)
+        If Not nodes.ContainsKey(key) Then
+            Dim node As New intersectiontype
+            node.id = nodes.Count + 1
+            node.location = location
+            nodes.Add(key, node)
+        End If
+        Return key
+    End Function
+
+    ''' <summary>
+    ''' The trimmed value at index, or "" when the index is -1 or past the end of the row.
+    ''' </summary>
+    Private Function GetNetworkFieldValue(ByVal values() As String, ByVal index As Integer) As String
+        If index < 0 Or index >= values.Length Then Return ""
+        Return values(index).Trim
+    End Function
+
+    ''' <summary>
+    ''' Adds each index i whose field names(i) holds texts(i) (ignoring case), or anything when
+    ''' texts(i) is blank.
+    ''' </summary>
+    Private Sub AddMatchedAttributes(ByVal fieldNames() As String, ByVal values() As String, ByVal names As List(Of String), ByVal texts As List(Of String), ByVal attributes As List(Of Integer))
+        Dim value As String
+        For i As Integer = 0 To Math.Min(names.Count, texts.Count) - 1
+            If names(i).Trim <> "" Then
+                value = GetNetworkFieldValue(values, GetNetworkFieldIndex(fieldNames, names(i)))
+                If value <> "" And (texts(i).Trim = "" Or String.Equals(value, texts(i).Trim, StringComparison.OrdinalIgnoreCase)) Then
+                    If Not attributes.Contains(i) Then attributes.Add(i)
+                End If
+            End If
+        Next
+    End Sub
+
+    Private Sub AddToRegion(ByVal regionZoom As SortedList(Of String, Rectangle), ByVal region As String, ByVal rect As Rectangle)
+        If region = "" Then Exit Sub
+        If regionZoom.ContainsKey(region) Then rect = Rectangle.Union(regionZoom(region), rect)
+        regionZoom(region) = rect
+    End Sub
+
+    ''' <summary>
     ''' Names are trimmed and compared case-sensitively, and the first match wins. If the name is
     ''' not found the result is -1 even when critical closes the form, so callers must check for -1.
     ''' </summary>
@@ -289,11 +504,10 @@ Public Class frmSelectNetwork
     End Function
 
     ''' <summary>
-    ''' The two points are ordered by X, so a pair gives the same key from either end when their X
-    ''' values differ.
+    ''' The two points are ordered by X, then Y, so a pair gives the same key from either end.
     ''' </summary>
     Private Function GetLocationPairKey(ByVal loc1 As Point, ByVal loc2 As Point) As String
-        If loc1.X > loc2.X Then
+        If loc1.X > loc2.X Or (loc1.X = loc2.X And loc1.Y > loc2.Y) Then
             Return loc2.ToString & loc1.ToString
         Else
             Return loc1.ToString & loc2.ToString

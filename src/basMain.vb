@@ -110,6 +110,22 @@ Module basMain
     Public DataHasChanged As Boolean = False
 
     ''' <summary>
+    ''' The network CSV: written by the shapefile conversion, chosen in frmNetworkSources.
+    ''' </summary>
+    Public CALNETIXNetworkCSVlocation As String = My.Application.Info.DirectoryPath & "\CALNETIXNetwork.csv"
+
+    ''' <summary>
+    ''' The network CSV on the server (Config.ImportCSVPath, a file or a folder holding
+    ''' CALNETIXNetwork.csv) or beside the executable; "" when there is no such file.
+    ''' </summary>
+    Public Function GetCALNETIXNetworkCSVLocation(ByVal fromServer As Boolean) As String
+        Dim location As String = If(fromServer, Config.ImportCSVPath, My.Application.Info.DirectoryPath)
+        If IO.Directory.Exists(location) Then location = IO.Path.Combine(location, "CALNETIXNetwork.csv")
+        If IO.File.Exists(location) Then Return location
+        Return ""
+    End Function
+
+    ''' <summary>
     ''' Fills 51 entries, 0 to MAX_OPTIONS inclusive, with 0 as the base case. The list is disabled
     ''' while it is rebuilt and re-enabled once the current option is selected.
     ''' </summary>

@@ -5,6 +5,7 @@ Public Class clsIntersection
 
     Public ID As String
     Public Key As String
+    Public SignalID As String
 
     Public IDDisplayOffsetY As Integer
     Public IDDisplayOffsetX As Integer

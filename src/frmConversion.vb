@@ -12,7 +12,8 @@ Public Class frmConversion
         intResult = Me.dlgSelectFolder.ShowDialog()
 
         If (intResult = DialogResult.OK) Then
-            Me.txtFolder.Text = Me.dlgSelectFolder.SelectedPath
+            ' Paths are built as folder & file name, so the folder ends with a separator.
+            Me.txtFolder.Text = Me.dlgSelectFolder.SelectedPath.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
         End If
     End Sub
 

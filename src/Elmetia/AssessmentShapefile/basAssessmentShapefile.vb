@@ -35,7 +35,7 @@ Module basAssessmentShapefile
         DataHasChanged = True
         ' Set after CurrentOptions.Load has read the file, so option 1 always starts at the base
         ' option whatever was stored.
-        CurrentOptions(1) = OPTION_1_BASE
+        CurrentOptions.CALNETIX_Option = 0
     End Sub
 
     Public Function CheckForMissingImportDataFiles(ByVal inputFolder As String) As List(Of String)

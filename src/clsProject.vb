@@ -36,7 +36,7 @@ Public Class clsProject
         PrintLine(ff, "CALNETIXOperatorPost," & SubstituteToCSV(Project.CALNETIX_Operator_post) & ",")
         PrintLine(ff, "WorkshopLocation," & SubstituteToCSV(Project.WorkshopLocation) & ",")
         PrintLine(ff, "WorkshopLocationPost," & SubstituteToCSV(Project.WorkshopLocation_post) & ",")
-        ' Dates are written day first; Load reads them back with DateValue.
+        ' Dates are written day first; Load reads them back with the same pattern.
         PrintLine(ff, "AssessmentDate," & Format(Project.AssessmentDate, "dd/MM/yyyy") & ",")
         PrintLine(ff, "AssessmentDatePost," & Format(Project.AssessmentDate_post, "dd/MM/yyyy") & ",")
         ' Only slots 1 to 50 are written; Options(0) is never saved or loaded.
@@ -90,9 +90,9 @@ Public Class clsProject
                 Case "CALNETIXOperatorPost"
                     CALNETIX_Operator_post = SubstituteFromCSV(Words(1))
                 Case "AssessmentDate"
-                    AssessmentDate = DateValue(Words(1))
+                    AssessmentDate = Date.ParseExact(Words(1), "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
                 Case "AssessmentDatePost"
-                    AssessmentDate_post = DateValue(Words(1))
+                    AssessmentDate_post = Date.ParseExact(Words(1), "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
                 Case "WorkshopLocation"
                     WorkshopLocation = SubstituteFromCSV(Words(1))
                 Case "WorkshopLocationPost"

@@ -40,11 +40,6 @@ Public Class clsOptions
     Public VersionStatus As Integer = 0
 
     ''' <summary>
-    ''' Set False after start-up and after a file is opened; nothing reads it in this version.
-    ''' </summary>
-    Public Current As Boolean
-
-    ''' <summary>
     ''' Toggled by F3; not saved and not cloned.
     ''' </summary>
     Public Linemarking As basConstants.LineMarkingType = basConstants.LineMarkingType.None

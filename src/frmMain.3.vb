@@ -69,7 +69,7 @@ Partial Public Class frmMain
 
         If tlscboOption.SelectedIndex <> CurrentOptions.CALNETIX_Option Then tlscboOption.SelectedIndex = CurrentOptions.CALNETIX_Option
 
-        CurrentOptions.Current = False
+        CurrentOptions.CurrentTool = Tool.Modify
         SetType(0)
         CurrentOptions.CALNETIX_Type = 0
         CurrentOptions.CALNETIX_IncludeREF(True) = True
@@ -79,10 +79,10 @@ Partial Public Class frmMain
         chbHideBlankAssessments.Checked = True
 
         ' The first argument is opened as a project, as when a project file launches the program.
-        ' Current is cleared again after opening.
+        ' After opening, the view returns to Modify, which redraws it (as Open does).
         If My.Application.CommandLineArgs.Count > 0 Then
             OpenFile(My.Application.CommandLineArgs.Item(0), False, False)
-            CurrentOptions.Current = False
+            CurrentOptions.CurrentTool = Tool.Modify
         End If
         ' Set last, so every step above runs while formLoading is still set.
         formLoading = False

@@ -37,6 +37,20 @@ Public Class clsFeature
 
     Public periodhide As List(Of Integer)
 
+    ''' <summary>
+    ''' A new feature holds what the feature panel shows for it: a 50 x 50 box, 20 pixel arrows,
+    ''' font size 8 and a blank 1 x 1 graphic at 100 % until a bitmap is chosen.
+    ''' </summary>
+    Public Sub New()
+        Size = New Size(50, 50)
+        arrowLocs = New List(Of Integer)
+        arrowLength = 20
+        fontSize = 8
+        graphic = New Bitmap(1, 1)
+        graphicZoom = 100
+        periodhide = New List(Of Integer)
+    End Sub
+
     Public Function Clone() As clsFeature
         Dim f As New clsFeature
         f.ID = ID

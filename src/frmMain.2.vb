@@ -40,14 +40,8 @@ Partial Public Class frmMain
             Case Tool.AddLink
                 Dim k As String = Intersections.GetKey(SelectedLoc.X, SelectedLoc.Y, False)
                 If k <> "" Then
-                    Dim linkKey As String = Links.CurrentKey(True)
+                    ' Draw.Main puts the confirmed link's label and selector point halfway along it.
                     Links.AddConfirm(k, Intersections.Item(k).Location)
-                    ' A confirmed link gets its label and selector point halfway along it.
-                    If Links.CurrentKey(True) <> "" Then
-                        With Links.Item(linkKey)
-                            .Location = New Point((.Location1.X + .Location2.X) \ 2, (.Location1.Y + .Location2.Y) \ 2)
-                        End With
-                    End If
                 Else
                     Links.RemoveTemp()
                 End If
@@ -63,7 +57,8 @@ Partial Public Class frmMain
                     Case Tool.CropSelect
                         ClipNetwork(r, True)
                     Case Tool.StretchSelect
-                        StretchNetwork(1.25, New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2), r)
+                        Dim c As New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
+                        StretchExtent(1.25, c, c, r)
                 End Select
                 CurrentOptions.CurrentTool = Tool.Modify
         End Select
@@ -95,11 +90,14 @@ Partial Public Class frmMain
 
             Case Tool.Modify
                 If e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
+                ' Only the object under the pointer is dragged; a press elsewhere moves nothing.
                 If Intersections.CurrentKey <> "" Then
+                    If Intersections.GetKey(loc.X, loc.Y, True) <> Intersections.CurrentKey Then Exit Sub
                     Intersections.SetLocation(Intersections.CurrentKey, loc)
                     Links.Update(Intersections.CurrentKey, Intersections.Item(Intersections.CurrentKey).Location)
                     basDraw.Main(picMain, CurrentOptions)
                 ElseIf Features.CurrentKey <> "" Then
+                    If Features.GetKey(loc.X, loc.Y) <> Features.CurrentKey Then Exit Sub
                     Features.SetLocation(Features.CurrentKey, loc)
                     basDraw.Main(picMain, CurrentOptions)
                 End If

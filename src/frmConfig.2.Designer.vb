@@ -1130,6 +1130,7 @@ Partial Class frmConfig
         '
         Me.cboAssessType.DropDownWidth = 100
         Me.cboAssessType.FormattingEnabled = True
+        Me.cboAssessType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboAssessType.Location = New System.Drawing.Point(41, 498)
         Me.cboAssessType.Name = "cboAssessType"
         Me.cboAssessType.Size = New System.Drawing.Size(91, 21)
@@ -1147,6 +1148,7 @@ Partial Class frmConfig
         'cboLevel
         '
         Me.cboLevel.FormattingEnabled = True
+        Me.cboLevel.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboLevel.Location = New System.Drawing.Point(138, 498)
         Me.cboLevel.Name = "cboLevel"
         Me.cboLevel.Size = New System.Drawing.Size(48, 21)
@@ -1174,6 +1176,7 @@ Partial Class frmConfig
         '
         Me.cboPrincipalNetwork.DropDownWidth = 200
         Me.cboPrincipalNetwork.FormattingEnabled = True
+        Me.cboPrincipalNetwork.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPrincipalNetwork.Location = New System.Drawing.Point(523, 498)
         Me.cboPrincipalNetwork.MaxDropDownItems = 10
         Me.cboPrincipalNetwork.Name = "cboPrincipalNetwork"
@@ -1184,6 +1187,7 @@ Partial Class frmConfig
         '
         Me.cboPriorityRoute.DropDownWidth = 200
         Me.cboPriorityRoute.FormattingEnabled = True
+        Me.cboPriorityRoute.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPriorityRoute.Location = New System.Drawing.Point(374, 498)
         Me.cboPriorityRoute.MaxDropDownItems = 10
         Me.cboPriorityRoute.Name = "cboPriorityRoute"
@@ -1194,6 +1198,7 @@ Partial Class frmConfig
         '
         Me.cboPriority.DropDownWidth = 150
         Me.cboPriority.FormattingEnabled = True
+        Me.cboPriority.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPriority.Location = New System.Drawing.Point(279, 498)
         Me.cboPriority.Name = "cboPriority"
         Me.cboPriority.Size = New System.Drawing.Size(89, 21)
@@ -1203,6 +1208,7 @@ Partial Class frmConfig
         '
         Me.cboMode.DropDownWidth = 100
         Me.cboMode.FormattingEnabled = True
+        Me.cboMode.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboMode.Location = New System.Drawing.Point(192, 498)
         Me.cboMode.Name = "cboMode"
         Me.cboMode.Size = New System.Drawing.Size(81, 21)
@@ -1356,6 +1362,7 @@ Partial Class frmConfig
         'cboREFPeriod
         '
         Me.cboREFPeriod.FormattingEnabled = True
+        Me.cboREFPeriod.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboREFPeriod.Location = New System.Drawing.Point(62, 124)
         Me.cboREFPeriod.Name = "cboREFPeriod"
         Me.cboREFPeriod.Size = New System.Drawing.Size(95, 21)

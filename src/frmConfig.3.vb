@@ -75,12 +75,12 @@ Partial Class frmConfig
 
         Next
 
-        For Mode As Integer = 0 To 11
+        For Mode As Integer = 0 To 13
 
             CType(GetControlByName(grpModes, "txtMode" & Mode), TextBox).Text = Config.MODEList(Mode)
-            ' Mode 6 has no short-description box, so looking it up would give Nothing and the
-            ' CType would fail.
-            If Mode <> 6 Then CType(GetControlByName(grpModes, "txtModeShort" & Mode), TextBox).Text = Config.ModeShortDesc(Mode, 0)
+            ' Modes 6 and 13 have no short-description box, so looking one up would give Nothing
+            ' and the CType would fail.
+            If Mode <> 6 And Mode <> 13 Then CType(GetControlByName(grpModes, "txtModeShort" & Mode), TextBox).Text = Config.ModeShortDesc(Mode, 0)
             ' The pedestrian and through-link RPF boxes exist only for modes 0 to 5.
             If Mode < 6 Then
                 CType(GetControlByName(grpModes, "chbIsPed" & Mode), CheckBox).Checked = Config.MODEIsPed(Mode)
@@ -359,7 +359,7 @@ Partial Class frmConfig
     Private Sub txtMode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMode0.TextChanged
         If Loading = False Then
             Dim ModeNum As Integer
-            ' Mode names end in one or two digits, because modes run 0 to 11. "txtMode0" is 8
+            ' Mode names end in one or two digits, because modes run 0 to 13. "txtMode0" is 8
             ' characters, so a 9-character name such as "txtMode11" needs the last two characters.
             If CType(sender, TextBox).Name.Length = "txtMode0".Length Then
                 ModeNum = Val(Microsoft.VisualBasic.Right(CType(sender, TextBox).Name, 1))

@@ -87,7 +87,7 @@ Partial Public Class frmConfig
     Private Sub txtPeriodWeighting_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtPeriodWeighting0.TextChanged
         If Loading Then Exit Sub
         Dim period As Integer = Val(Microsoft.VisualBasic.Right(CType(sender, TextBox).Name, 1))
-        Config.PeriodWeighting(period) = CType(sender, TextBox).Text
+        Config.PeriodWeighting(period) = Val(CType(sender, TextBox).Text)
         Config.SetInterfaceDescriptors()
     End Sub
 
@@ -99,14 +99,14 @@ Partial Public Class frmConfig
         ' Costs are stored per period, so the cost boxes edit whichever period cboREFPeriod
         ' currently shows.
         Dim period As Integer = cboREFPeriod.SelectedIndex
-        Config.ModeCost(period)(mode) = CType(sender, TextBox).Text
+        Config.ModeCost(period)(mode) = Val(CType(sender, TextBox).Text)
     End Sub
 
     Private Sub txtOccupancy_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtOccupancy5.TextChanged, txtOccupancy4.TextChanged, txtOccupancy3.TextChanged, txtOccupancy2.TextChanged, txtOccupancy1.TextChanged, txtOccupancy0.TextChanged
         If Loading Then Exit Sub
         Dim mode As Integer = Val(Microsoft.VisualBasic.Right(CType(sender, TextBox).Name, 1))
         Dim period As Integer = cboREFPeriod.SelectedIndex
-        Config.ModeOccupancy(period)(mode) = CType(sender, TextBox).Text
+        Config.ModeOccupancy(period)(mode) = Val(CType(sender, TextBox).Text)
     End Sub
 
     Private Sub txtBaseVolume_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtBaseVolume.TextChanged
@@ -142,7 +142,7 @@ Partial Public Class frmConfig
 
     Private Sub txtThruPutMax_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtThruPutMax5.TextChanged, txtThruPutMax4.TextChanged, txtThruPutMax3.TextChanged, txtThruPutMax2.TextChanged, txtThruPutMax1.TextChanged, txtThruPutMax0.TextChanged
         Dim thruput As Integer = Val(Microsoft.VisualBasic.Right(CType(sender, TextBox).Name, 1))
-        Config.ThruPutMax(thruput) = CType(sender, TextBox).Text
+        Config.ThruPutMax(thruput) = Val(CType(sender, TextBox).Text)
     End Sub
 
     Private Sub txtThruPutInterval_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtThruPutInterval5.TextChanged, txtThruPutInterval4.TextChanged, txtThruPutInterval3.TextChanged, txtThruPutInterval2.TextChanged, txtThruPutInterval1.TextChanged, txtThruPutInterval0.TextChanged
@@ -445,7 +445,7 @@ Partial Public Class frmConfig
 
     Private Sub txtImportMinDistBtnInter_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtImportMinDistBtnInter.TextChanged
         If Loading Then Exit Sub
-        Config.ImportMinDistBtnInter = txtImportMinDistBtnInter.Text
+        Config.ImportMinDistBtnInter = Val(txtImportMinDistBtnInter.Text)
     End Sub
 
     Private Sub chbImportFlipYCoord_CheckedChanged(sender As Object, e As EventArgs) Handles chbImportFlipYCoord.CheckedChanged
@@ -632,6 +632,9 @@ Partial Public Class frmConfig
                 If Not PasswordCheck() Then tabTools.SelectedIndex = 0
             End If
         End If
+        ' Descriptor edits rebuild the lists the other tabs use and clear the REF period
+        ' (Config.SetInterfaceDescriptors); choosing the period again refills the form.
+        If cboREFPeriod.SelectedIndex < 0 Then cboREFPeriod.SelectedIndex = 0
     End Sub
 
     Private Sub btnExport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExport.Click

@@ -1741,9 +1741,10 @@ Public Class clsLinks
     End Function
 
     ''' <summary>
-    ''' Computes the best and worst score of an assessment from its change and confidence. Score
-    ''' type 5, or forcePostScores, reads the post-implementation change, confidence and LOS instead
-    ''' of the current ones.
+    ''' Computes the best and worst score of an assessment from its change and confidence.
+    ''' forcePostScores reads the post-implementation change, confidence and LOS instead of the
+    ''' current ones. The view does not choose them: UpdateAssessment asks for both, and in the
+    ''' Post-implementation view the estimate would otherwise be stored as the post scores.
     ''' </summary>
     Public Sub GetChangeRange(ByVal linkkey As String, ByVal assess As clsAssessment, ByVal options As clsOptions, ByRef BestScore As Single, ByRef WorstScore As Single, Optional ByVal forcePostScores As Boolean = False)
         ' Get the change range
@@ -1755,7 +1756,7 @@ Public Class clsLinks
         Dim change As String
         Dim confidence As String
         Dim losPost As String
-        If options.CurrentTool(True) = 5 Or forcePostScores Then
+        If forcePostScores Then
             change = assess.LOSChange_post
             confidence = assess.Confidence_post
             losPost = assess.LOS_post
@@ -2052,6 +2053,7 @@ Public Class clsLinks
             lstLinks.Add(linkKey)
         End If
         Dim currentPeriod As Integer = options.CALNETIX_Period
+        Dim currentMode As Integer = options.CALNETIX_Mode
         For Each s In lstLinks
             Dim s1 As String = s
             ' Get the key
@@ -2086,8 +2088,9 @@ Public Class clsLinks
                     thisPersonThroughput += (thruputthiscase - thruputbasecase)
                 End If
                 assess = Nothing
-                ' Restore the period
+                ' Restore the period and the mode, which the next link's filter reads
                 options.CALNETIX_Period = currentPeriod
+                options.CALNETIX_Mode = currentMode
             Next
         Next
         Return thisPersonThroughput

@@ -466,6 +466,10 @@ Partial Public Class frmMain
                 UpdateSplitLayout()
                 btnPrevPage.Visible = True
                 btnNextPage.Visible = True
+                ' The page buttons sit at the foot of the collapsed map pane (Mono loses their
+                ' bottom anchoring when the pane shrinks).
+                btnPrevPage.Top = spcMain.Panel2.ClientSize.Height - btnPrevPage.Height
+                btnNextPage.Top = btnPrevPage.Top
                 tlslblPeriod.Visible = True
                 ' The Base view reverses the rule of the SupBase view: level 1 with type 0 gets
                 ' period 10, and all other cases keep the full list.

@@ -42,6 +42,9 @@ Partial Public Class frmMain
 
         dgvEdit.DefaultCellStyle.WrapMode = DataGridViewTriState.True
         dgvEdit.DefaultCellStyle.BackColor = Color.White
+        ' Rows are 17 pixels high; Mono draws no text in a text cell whose line does not fit, as
+        ' with its default 8.25 point font, so the cells use 8 points.
+        dgvEdit.DefaultCellStyle.Font = New Font(dgvEdit.Font.FontFamily, 8)
         ' View 6 is the paged table of every intersection. It scrolls and titles the window with
         ' the option, period and level; other views run without scroll bars.
         If preferences.CurrentTool = 6 Then
@@ -53,6 +56,9 @@ Partial Public Class frmMain
             dgvEdit.ScrollBars = ScrollBars.None
             ' This combination returns here, before SuspendLayout, with no rows added.
             If preferences.CALNETIX_Type = 0 And preferences.CALNETIX_Level > 1 And preferences.CALNETIX_Period = 10 Then 'slow
+                ' The grid may be left without columns, which Mono cannot paint once it has been
+                ' scrolled sideways, so it is hidden until UpdateLayout shows it again.
+                dgvEdit.Visible = False
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If

@@ -1664,6 +1664,7 @@ Partial Class frmMain
         'tabLegend
         '
         Me.tabLegend.BackColor = System.Drawing.SystemColors.Control
+        Me.tabLegend.AutoScroll = True
         Me.tabLegend.Controls.Add(Me.picLegend)
         Me.tabLegend.Location = New System.Drawing.Point(4, 22)
         Me.tabLegend.Name = "tabLegend"

@@ -44,7 +44,7 @@ Partial Public Class frmMain
         dgvEdit.DefaultCellStyle.BackColor = Color.White
         ' Rows are 17 pixels high; Mono draws no text in a text cell whose line does not fit, as
         ' with its default 8.25 point font, so the cells use 8 points.
-        dgvEdit.DefaultCellStyle.Font = New Font(dgvEdit.Font.FontFamily, 8)
+        If dgvEdit.DefaultCellStyle.Font.Size <> 8 Then dgvEdit.DefaultCellStyle.Font = New Font(dgvEdit.Font.FontFamily, 8)
         ' View 6 is the paged table of every intersection. It scrolls and titles the window with
         ' the option, period and level; other views run without scroll bars.
         If preferences.CurrentTool = 6 Then

@@ -155,6 +155,36 @@ Public Class ViewTests
     End Sub
 
     <Fact>
+    Public Sub TableViewPagesAtAnIntersectionAfter500Rows()
+        Run(Sub()
+                ' A chain of 44 more links; with blank rows shown each inner intersection has 12.
+                Dim previous As String = basMain.Intersections.List.Item(1).Key
+                For i As Integer = 1 To 44
+                    Dim nextKey As String = basMain.Intersections.Add(New Point(2700 + i * 40, 2400), 35)
+                    basMain.Links.AddTemp(previous, basMain.Intersections.Item(previous).Location)
+                    basMain.Links.AddConfirm(nextKey, basMain.Intersections.Item(nextKey).Location)
+                    previous = nextKey
+                Next
+                basMain.Links.CurrentKey(True) = ""
+                App.Main.tabLegendDisplay.SelectedTab = App.Main.tabEdit
+                App.Main.chbHideBlankAssessments.Checked = False
+                Try
+                    App.Main.tlsbtnTableView.PerformClick()
+                    Dim rows = App.Main.dgvEdit.Rows
+                    Assert.True(App.Main.btnNextPage.Enabled)
+                    Assert.NotEqual("Total", rows(rows.Count - 1).Cells(2).Value)
+                    App.Main.btnNextPage.PerformClick()
+                    Assert.Equal("Total", rows(rows.Count - 1).Cells(2).Value)
+                    Assert.False(App.Main.btnNextPage.Enabled)
+                    Assert.True(App.Main.btnPrevPage.Enabled)
+                Finally
+                    App.Main.chbHideBlankAssessments.Checked = True
+                    App.Main.tabLegendDisplay.SelectedIndex = 0
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ThruputViewCountsEveryModeOfEveryLink()
         Run(Sub()
                 Dim a As String = basMain.Intersections.List.Item(1).Key

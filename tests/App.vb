@@ -80,6 +80,18 @@ Public NotInheritable Class App
                                           shown.Set()
                                       End Try
                                   End Sub)
+            ' The windows are disposed on their own thread before the process ends, so that no
+            ' finalizer is left to free their GDI+ resources after the runner has finished.
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                                 If Main Is Nothing OrElse Main.IsDisposed Then Return
+                                                                 Main.Invoke(New MethodInvoker(Sub()
+                                                                                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                                                       f.Dispose()
+                                                                                                   Next
+                                                                                                   Application.ExitThread()
+                                                                                               End Sub))
+                                                                 uiThread.Join(TimeSpan.FromSeconds(10))
+                                                             End Sub
             uiThread.SetApartmentState(ApartmentState.STA)
             uiThread.IsBackground = True
             uiThread.Start()

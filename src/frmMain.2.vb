@@ -53,7 +53,7 @@ Partial Public Class frmMain
                 Dim r As Rectangle = Rectangle.FromLTRB(Math.Min(RectStartloc.X, SelectedLoc.X), Math.Min(RectStartloc.Y, SelectedLoc.Y), Math.Max(RectStartloc.X, SelectedLoc.X), Math.Max(RectStartloc.Y, SelectedLoc.Y))
                 Select Case CurrentOptions.CurrentTool
                     Case Tool.DeleteSelect
-                        DeleteNetworkInRectangle(r)
+                        RemoveNetwork(r, True)
                     Case Tool.CropSelect
                         ClipNetwork(r, True)
                     Case Tool.StretchSelect
@@ -102,37 +102,6 @@ Partial Public Class frmMain
                     basDraw.Main(picMain, CurrentOptions)
                 End If
         End Select
-    End Sub
-
-    ''' <summary>
-    ''' Deletes the intersections (with their links), links and features whose locations lie in
-    ''' the rectangle, given in network coordinates.
-    ''' </summary>
-    Private Sub DeleteNetworkInRectangle(ByVal r As Rectangle)
-        Dim deadIntersections As New List(Of String)
-        For Each i As clsIntersection In Intersections.List
-            If r.Contains(i.Location) Then deadIntersections.Add(i.Key)
-        Next
-        Dim deadLinks As New List(Of String)
-        For Each l As clsLink In Links.List
-            If r.Contains(l.Location) Or deadIntersections.Contains(l.Intersection1) Or deadIntersections.Contains(l.Intersection2) Then deadLinks.Add(l.Key)
-        Next
-        Dim deadFeatures As New List(Of String)
-        For Each f As clsFeature In Features.List
-            If r.Contains(f.Location) Then deadFeatures.Add(f.Key)
-        Next
-        For Each k As String In deadIntersections
-            Intersections.Remove(k)
-        Next
-        For Each k As String In deadLinks
-            Links.Remove(k)
-        Next
-        For Each k As String In deadFeatures
-            Features.Remove(k)
-        Next
-        Intersections.CurrentKey = ""
-        Links.CurrentKey(True) = ""
-        Features.CurrentKey = ""
     End Sub
 
 End Class

@@ -91,6 +91,8 @@ Public NotInheritable Class App
                                                                                                    Application.ExitThread()
                                                                                                End Sub))
                                                                  uiThread.Join(TimeSpan.FromSeconds(10))
+                                                                 Directory.SetCurrentDirectory(Path.GetTempPath())
+                                                                 Directory.Delete(WorkFolder, True)
                                                              End Sub
             uiThread.SetApartmentState(ApartmentState.STA)
             uiThread.IsBackground = True

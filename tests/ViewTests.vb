@@ -56,6 +56,15 @@ Public Class ViewTests
         Edit("OptionLOS", 2, "D")
     End Sub
 
+    ''' <summary>Option 1's estimate on the same approach: general traffic at LOS D, confidence high.</summary>
+    Private Shared Sub EnterOptionEstimate()
+        EnterBaseCase()
+        App.Main.tlsbtnAssessment.PerformClick()
+        ClickApproach(1)
+        Edit("OptionLOS", 0, "D")
+        Edit("Confidence", 0, "H")
+    End Sub
+
     Private Shared Function HasColour(ByVal pic As PictureBox, ByVal colour As Color) As Boolean
         Dim bmp As Bitmap = CType(pic.Image, Bitmap)
         For x As Integer = 0 To bmp.Width - 1
@@ -87,11 +96,7 @@ Public Class ViewTests
     <Fact>
     Public Sub AssessmentViewScoresTheOptionAgainstTheBaseCase()
         Run(Sub()
-                EnterBaseCase()
-                App.Main.tlsbtnAssessment.PerformClick()
-                ClickApproach(1)
-                Edit("OptionLOS", 0, "D")
-                Edit("Confidence", 0, "H")
+                EnterOptionEstimate()
                 Assert.Equal(1, basMain.CurrentOptions.CALNETIX_Option)
                 Assert.Equal("E", App.Main.dgvEdit("BaseLOS", 0).Value)
                 Assert.Equal("M+", App.Main.dgvEdit("Change", 0).Value)
@@ -103,11 +108,7 @@ Public Class ViewTests
     <Fact>
     Public Sub PostImplementationViewKeepsTheEstimate()
         Run(Sub()
-                EnterBaseCase()
-                App.Main.tlsbtnAssessment.PerformClick()
-                ClickApproach(1)
-                Edit("OptionLOS", 0, "D")
-                Edit("Confidence", 0, "H")
+                EnterOptionEstimate()
                 App.Main.tlsbtnPostAssessment.PerformClick()
                 ClickApproach(1)
                 Edit("LOSPost", 0, "C")
@@ -210,10 +211,7 @@ Public Class ViewTests
     <Fact>
     Public Sub OptionsSummaryDrawsTheUsedOptionsForThePeriodAndAllPeriods()
         Run(Sub()
-                EnterBaseCase()
-                App.Main.tlsbtnAssessment.PerformClick()
-                ClickApproach(1)
-                Edit("OptionLOS", 0, "D")
+                EnterOptionEstimate()
                 Dim heights As Integer() = Nothing
                 App.WhenDialogOpens("frmOptionSummary", Sub(f)
                                                             heights = {App.Find(Of PictureBox)(f, "picSummary").Image.Height, App.Find(Of PictureBox)(f, "picTotal").Image.Height}
@@ -251,11 +249,7 @@ Public Class ViewTests
     <Fact>
     Public Sub WeightingsAndDisplayTabsChangeScoresAndMap()
         Run(Sub()
-                EnterBaseCase()
-                App.Main.tlsbtnAssessment.PerformClick()
-                ClickApproach(1)
-                Edit("OptionLOS", 0, "D")
-                Edit("Confidence", 0, "H")
+                EnterOptionEstimate()
                 App.Main.tabLegendDisplay.SelectedTab = App.Main.tabWeightings
                 App.Main.chbIncludeREF.Checked = False
                 Assert.Equal(1.34F, Cell("Worst", 0), 2)

@@ -276,7 +276,7 @@ Public Class clsConfig
                     .tlscboPeriod.SelectedIndex = CurrentOptions.CALNETIX_Period
 
             End Select
-            .clbPeriodHide.ClearSelected()
+            .clbPeriodHide.Items.Clear()
             ' Only the named periods 0 to 9 are listed, without "All Periods".
             For i = 0 To 9
                 .clbPeriodHide.Items.Add(PeriodList(i))

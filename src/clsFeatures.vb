@@ -286,7 +286,7 @@ Public Class clsFeatures
                             If f.graphicfile <> "" Then
                                 ' The file name is resolved against the current directory. If the
                                 ' file does not exist, graphic is left unset.
-                                Dim graphicPath As String = IO.Directory.GetCurrentDirectory & "\" & f.graphicfile
+                                Dim graphicPath As String = IO.Path.Combine(IO.Directory.GetCurrentDirectory, f.graphicfile)
                                 If IO.File.Exists(graphicPath) Then
                                     f.graphic = Image.FromFile(graphicPath)
                                 End If

@@ -304,8 +304,8 @@ Public Class clsLinks
     Public Sub Split(ByVal key As String)
         ' Splits the link at its Location by placing a new intersection there. The original link
         ' keeps its Intersection1 end and now ends at the new intersection. A new link runs from
-        ' the new intersection to the old Intersection2 and copies the ID, label settings,
-        ' priority routes above 0, networks and places.
+        ' the new intersection to the old Intersection2 and copies the ID, label settings, the
+        ' no-assessment tick of that far end, priority routes above 0, networks and places.
         Dim startinter As String = p_Links(key).Intersection1
 
         'Update information is derived from the original link
@@ -322,6 +322,7 @@ Public Class clsLinks
         p_Links(newkey).ShowIcons = p_Links(key).ShowIcons
         p_Links(newkey).Intersection2 = p_Links(key).Intersection2
         p_Links(newkey).Location2 = p_Links(key).Location2
+        p_Links(newkey).NoAssess(1) = p_Links(key).NoAssess(1)
         For Each rp In p_Links(key).PriorityRoutes
             If rp > 0 Then p_Links(newkey).PriorityRoutes.Add(rp)
         Next
@@ -339,7 +340,7 @@ Public Class clsLinks
         p_Links(key).NoAssess(1) = False
         p_Links(newkey).Intersection1 = interKey
         p_Links(newkey).Location1 = Intersections.Item(interKey).Location
-        p_Links(key).NoAssess(0) = False
+        p_Links(newkey).NoAssess(0) = False
 
         ' Add Assessments
         For Each assesskey In basMain.Links.Item(key).AssessmentList
@@ -360,12 +361,15 @@ Public Class clsLinks
 
     'Reverses the direction of the link
     Public Sub Reverse(ByVal key As String)
-        ' Swaps the two ends and flips every assessment's direction, so each assessment stays with
-        ' the same intersection end.
+        ' Swaps the two ends and flips every assessment's direction and the no-assessment ticks, so
+        ' each stays with the same intersection end.
         Dim inter1 As String = p_Links(key).Intersection1
         Dim inter2 As String = p_Links(key).Intersection2
         Dim startloc As Point = p_Links(key).Location1
         Dim endloc As Point = p_Links(key).Location2
+        Dim startNoAssess As Boolean = p_Links(key).NoAssess(0)
+        p_Links(key).NoAssess(0) = p_Links(key).NoAssess(1)
+        p_Links(key).NoAssess(1) = startNoAssess
 
         'Switch the origination and destination intersections for linkKey     
         p_Links(key).Intersection1 = inter2

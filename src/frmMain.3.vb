@@ -118,6 +118,7 @@ Partial Public Class frmMain
                 Else
                     CurrentOptions.Linemarking = basConstants.LineMarkingType.WithoutLineMarking
                 End If
+                Draw.Main(picMain, CurrentOptions)
             Case Keys.F4
                 ' Item 5 of clbShow is flipped, mirrored into ShowIncluded(5) and then redrawn.
                 clbShow.SetItemChecked(5, Not (clbShow.GetItemChecked(5)))

@@ -102,7 +102,7 @@ Partial Public Class frmMain
         Features.CurrentKey = ""
         Intersections.Add(SelectedLoc, 50, "")
         Intersections.SetCurrent(SelectedLoc.X, SelectedLoc.Y)
-        basDraw.Main(picMain, CurrentOptions)
+        UpdateLayout(False, False)
     End Sub
 
     Private Sub mnuAddMinorIntersection_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAddMinorIntersection.Click
@@ -112,7 +112,7 @@ Partial Public Class frmMain
         Features.CurrentKey = ""
         Intersections.Add(SelectedLoc, 35, "")
         Intersections.SetCurrent(SelectedLoc.X, SelectedLoc.Y)
-        basDraw.Main(picMain, CurrentOptions)
+        UpdateLayout(False, False)
     End Sub
 
     Private Sub mnuAddLink_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAddLink.Click
@@ -139,7 +139,7 @@ Partial Public Class frmMain
         Features.CurrentKey = ""
         Features.Add(SelectedLoc)
         Features.SetCurrent(SelectedLoc.X, SelectedLoc.Y)
-        basDraw.Main(picMain, CurrentOptions)
+        UpdateLayout(False, False)
     End Sub
 
     Private Sub mnuSplitLink_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSplitLink.Click

@@ -418,6 +418,8 @@ Partial Public Class frmMain
                         If basMain.Intersections.SetCurrent(SelectedLoc.X, SelectedLoc.Y) <> "" Then bAdd = False
                         If basMain.Links.SetCurrent(SelectedLoc.X, SelectedLoc.Y, False) <> "" Then bAdd = False
                         If basMain.Features.SetCurrent(SelectedLoc.X, SelectedLoc.Y) <> "" Then bAdd = False
+                        ' The panels follow the selection the right-click made, as after a left-click.
+                        UpdateLayout(False, False)
                         mnuAddFeature.Enabled = bAdd
                         mnuAddFeature.Visible = bAdd
                         mnuAddIntersection.Enabled = bAdd

@@ -13,6 +13,19 @@ Public Class DrawTests
                     ' The link runs along y = 2400 from x = 2300 to 2700: picture row 400.
                     Assert.NotEqual(Color.White.ToArgb(), map.GetPixel(500, 400).ToArgb())
                     Assert.Equal(Color.White.ToArgb(), map.GetPixel(500, 300).ToArgb())
+
+                    ' F3 draws the route types without their line marking, and again with it.
+                    Dim lineType As Drawing2D.DashStyle = basMain.Config.RTLineType(0)
+                    basMain.Config.RTLineType(0) = Drawing2D.DashStyle.Dash
+                    App.Main.UpdateLayout(False, True)
+                    Dim gaps = Function() Enumerable.Range(350, 300).Count(Function(x) DirectCast(App.Main.picMain.Image, Bitmap).GetPixel(x, 400).ToArgb() = Color.White.ToArgb())
+                    Dim pressF3 = Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(App.Main, New Object() {New KeyEventArgs(Keys.F3)})
+                    Assert.NotEqual(0, gaps())
+                    pressF3()
+                    Assert.Equal(0, gaps())
+                    pressF3()
+                    Assert.NotEqual(0, gaps())
+                    basMain.Config.RTLineType(0) = lineType
                 End Sub)
     End Sub
 

@@ -52,10 +52,21 @@ Public Class MapEditingTests
                     Assert.False(App.Main.grpIntersection.Visible)
                     App.Main.txtLinkID.Text = "Main Rd"
                     Assert.Equal("Main Rd", basMain.Links.List.Item(0).ID)
+                    ' A right-click elsewhere moves the selection, and the panels follow it.
+                    MapMouse("MouseClick", MouseButtons.Right, EmptySpot)
+                    App.Main.cmsNetworkMenu.Close()
+                    Assert.False(App.Main.grpLink.Visible)
 
                     Click(New Point(2500, 2550))
                     Assert.True(App.Main.grpFeature.Visible)
                     Assert.Equal("", basMain.Links.CurrentKey)
+                    ' Arrows leave the 50 x 50 box where their boxes sit: 4 top middle, 9 bottom right.
+                    App.Main.chbArrowLoc4.Checked = True
+                    App.Main.chbArrowLoc9.Checked = True
+                    Dim tl As Point = basMain.CurrentOptions.TopLeft(True)
+                    Dim map As Bitmap = DirectCast(App.Main.picMain.Image, Bitmap)
+                    Assert.NotEqual(Color.White.ToArgb(), map.GetPixel(2500 - tl.X, 2515 - tl.Y).ToArgb())
+                    Assert.NotEqual(Color.White.ToArgb(), map.GetPixel(2532 - tl.X, 2582 - tl.Y).ToArgb())
 
                     Click(EmptySpot)
                     Assert.False(App.Main.grpFeature.Visible)
@@ -180,11 +191,19 @@ Public Class MapEditingTests
     Public Sub LinkIsReversedAndSplit()
         App.Run(Sub()
                     SmallNetworkInEditView()
+                    Dim ticks = Function(i As Integer) {basMain.Links.List.Item(i).NoAssess(0), basMain.Links.List.Item(i).NoAssess(1)}
+                    Click(LinkMiddle)
+                    App.Main.chbLinkNoAssess0.Checked = True
                     ChooseFromMenu(LinkMiddle, App.Main.mnuReverseLink)
                     Assert.Equal(B, basMain.Links.List.Item(0).Location1)
+                    Assert.Equal({False, True}, ticks(0))
+                    Click(LinkMiddle)
+                    App.Main.chbLinkNoAssess0.Checked = True
                     ChooseFromMenu(LinkMiddle, App.Main.mnuSplitLink)
                     Assert.Equal(2, basMain.Links.Count)
                     Assert.Equal(LinkMiddle, basMain.Links.List.Item(0).Location2)
+                    Assert.Equal({True, False}, ticks(0))
+                    Assert.Equal({False, True}, ticks(1))
                 End Sub)
     End Sub
 

@@ -28,11 +28,18 @@ Public Class StartupTests
     Public Sub SavedProjectOpensWithTheSameNetwork()
         App.Run(Sub()
                     MakeSmallNetwork()
+                    basMain.Features.Add(New Point(2500, 2550))
+                    basMain.Features.Item(basMain.Features.CurrentKey).graphicfile = "tree.bmp"
+                    Using tree As New Bitmap(12, 8)
+                        tree.Save(Path.Combine(App.WorkFolder, "tree.bmp"), Imaging.ImageFormat.Bmp)
+                    End Using
                     Dim file As String = Path.Combine(App.WorkFolder, "roundtrip.calnetix")
                     basMain.SaveFile(False, file)
                     basMain.ClearAll()
                     Assert.Equal(0, basMain.Links.List.Count)
                     basMain.OpenFile(file)
+                    Assert.Equal(New Size(12, 8), basMain.Features.List.Item(0).graphic.Size)
+                    Assert.Equal(10, App.Main.clbPeriodHide.Items.Count)
                     Assert.Equal(2, basMain.Intersections.List.Count)
                     Dim lnk As clsLink = basMain.Links.List.Item(0)
                     Assert.Equal("High St", lnk.ID)

@@ -191,7 +191,7 @@ Module basMain
 
     ''' <summary>
     ''' Returns the prompt's answer when it is No or Cancel, without saving. Returns Cancel for the
-    ''' reserved name. Otherwise returns Yes.
+    ''' reserved name and when the file dialog is cancelled. Otherwise returns Yes.
     ''' </summary>
     Public Function SaveFile(ByVal promptfirst As Boolean, Optional ByVal fixedFileName As String = "", Optional ByVal includeCancel As Boolean = True, Optional ByVal undoFile As String = "") As MsgBoxResult
         Dim result As MsgBoxResult
@@ -229,6 +229,8 @@ Module basMain
                         fixedFileName = frmMain.dlgSaveFile.FileName
                     End If
                 End If
+            Else
+                Return MsgBoxResult.Cancel
             End If
         End If
 

@@ -48,9 +48,9 @@ Public Class clsAssessment
     End Property
     Public Sub SetKey()
         Dim s As String
-        ' The six numbers are joined with no separator in the order shown; for example 1, 2, 0, 3,
-        ' 1, 2 gives "120312".
-        s = CStr(LinkDirection) & CStr(OptionNum) & CStr(AssessmentType) & CStr(Mode) & CStr(Period) & CStr(Level)
+        ' The six numbers are joined with "|" in the order shown, so different fields always give
+        ' different keys; for example 1, 2, 0, 3, 1, 2 gives "1|2|0|3|1|2".
+        s = CStr(LinkDirection) & "|" & CStr(OptionNum) & "|" & CStr(AssessmentType) & "|" & CStr(Mode) & "|" & CStr(Period) & "|" & CStr(Level)
 
         p_Key = s
     End Sub

@@ -868,9 +868,10 @@ Public Class clsLinks
 
     ' Get the assessment key from the options
     Public Function GetAssessmentKey(ByVal options As clsOptions) As String
-        ' Joins direction, option, type, mode, period and level with no separator. For example,
-        ' direction 1, option 2, type 0, mode 3, period 4 and level 2 give "120342".
-        Return "" + options.CALNETIX_Direction.ToString() + options.CALNETIX_Option.ToString() + options.CALNETIX_Type.ToString() + options.CALNETIX_Mode.ToString() + options.CALNETIX_Period.ToString() + options.CALNETIX_Level.ToString()
+        ' Joins direction, option, type, mode, period and level with "|", as clsAssessment.SetKey
+        ' does. For example, direction 1, option 2, type 0, mode 3, period 4 and level 2 give
+        ' "1|2|0|3|4|2".
+        Return "" + options.CALNETIX_Direction.ToString() + "|" + options.CALNETIX_Option.ToString() + "|" + options.CALNETIX_Type.ToString() + "|" + options.CALNETIX_Mode.ToString() + "|" + options.CALNETIX_Period.ToString() + "|" + options.CALNETIX_Level.ToString()
     End Function
 
     ' Get the assessment key from the options
@@ -1235,13 +1236,15 @@ Public Class clsLinks
     End Property
 
     ''' <summary>
-    ''' Finds the assessment on srcLinkkey that matches all six target values. If none exists, it
+    ''' Finds the assessment on srcLinkkey that matches all six target values; a level 1 target is
+    ''' always period 10, where level 1 keeps its one assessment (CleanUpData). If none exists, it
     ''' clones srcAssessmentKey from the same link, sets the target values, blanks the inputs and
     ''' stores the clone. Inputs are cleared to "" rather than " ". BaseThruPut and the post fields
     ''' are carried over from the source.
     ''' </summary>
     Public Function GetMatchingAssessment(ByVal srcLinkkey As String, ByVal srcAssessmentKey As String, ByVal target_option As Integer, ByVal target_type As Integer, ByVal target_level As Integer, ByVal target_period As Integer, ByVal target_direction As Integer, ByVal target_mode As Integer, ByRef matchingAssessmentKey As String) As clsAssessment
         ' Get a matching assessment between links.  If one does not exist, create a new one.
+        If target_level = 1 Then target_period = 10
         For Each el In basMain.Links.Item(srcLinkkey).AssessmentList
             Dim a As clsAssessment = el
             Dim match As Boolean = True

@@ -116,7 +116,8 @@ Public Class frmCopyAssessments
                         iPeriod = assmtS.Period
                         ' Remapping happens only with exactly one source and one target period
                         ' checked; otherwise each assessment lands in its own period and the other
-                        ' target ticks are ignored.
+                        ' target ticks are ignored. A level 1 target is always period 10
+                        ' (GetMatchingAssessment).
                         If clbPeriodsSource.CheckedIndices.Count = 1 And clbPeriodsTarget.CheckedIndices.Count = 1 Then
                             If clbPeriodsSource.CheckedIndices(0) <> clbPeriodsTarget.CheckedIndices(0) Then
                                 iPeriod = clbPeriodsTarget.CheckedIndices(0)

@@ -346,6 +346,8 @@ Partial Public Class frmMain
 #Region "Options Toolbar" ' ================================================================================================================
 
     Private Sub tlsbtnOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnOptions.Click
+        ' The undo entry is recorded before the dialog opens, as for the configuration.
+        Undos.Add("Project Info change")
         frmProjectInfo.ShowDialog(Me)
     End Sub
 

@@ -4,12 +4,11 @@ Public Class frmProjectInfo
     End Sub
 
     ''' <summary>
-    ''' Edits reach Project as they are typed, so closing records one undo entry for the whole
-    ''' session and reverts nothing. Escape also runs this handler because btnClose is the form's
-    ''' CancelButton.
+    ''' Edits reach Project as they are typed, so closing reverts nothing; the undo entry for the
+    ''' whole session is recorded before the dialog opens (frmMain.tlsbtnOptions_Click). Escape
+    ''' also runs this handler because btnClose is the form's CancelButton.
     ''' </summary>
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        Undos.Add("Project Info change")
         Me.Close()
     End Sub
 

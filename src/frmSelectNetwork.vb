@@ -497,7 +497,7 @@ Public Class frmSelectNetwork
             End If
         Next
         If critical Then
-            MsgBox("Field name: " & fieldName & " not found in CALNETIXNetwork.csv", MsgBoxStyle.Critical)
+            MsgBox("Field name: " & fieldName & " not found in NFAnetwork.csv", MsgBoxStyle.Critical)
             Me.Close()
         End If
         Return -1

@@ -93,6 +93,8 @@ Public Class DialogTests
                                           "Assumptions,Flows as 2024,", "Conclusions,Worth doing,", "CommentsAHeader,Safety,"}
                         Assert.Contains(expected, lines)
                     Next
+                    App.Main.tlsbtnUndo.PerformClick()
+                    Assert.Equal("", basMain.Project.MapRef)
                 End Sub)
     End Sub
 
@@ -122,7 +124,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub CopyIntoAnotherLevelAndPeriodTakesOnlyComments()
+    Public Sub CopyIntoLevelOneLandsInPeriod10AndTakesOnlyComments()
         App.Run(Sub()
                     MakeSmallProject()
                     App.WhenDialogOpens("frmCopyAssessments", Sub(copy)
@@ -140,7 +142,7 @@ Public Class DialogTests
                     App.Main.tlsbtnCopyAssessments.PerformClick()
                     Dim copied = Assessments(1).Where(Function(a) a.Level = 1).ToList()
                     Assert.Equal(2, copied.Count)
-                    Assert.All(copied, Sub(a) Assert.Equal(2, a.Period))
+                    Assert.All(copied, Sub(a) Assert.Equal(10, a.Period))
                     Assert.All(copied, Sub(a) Assert.Equal("", a.OptionLOS.Trim()))
                     Assert.All(copied, Sub(a) Assert.Equal("", a.LOSChange.Trim()))
                     Assert.Equal("option 1 mode 0", copied(0).CommentsA)
@@ -289,6 +291,12 @@ Public Class DialogTests
         App.Run(Sub()
                     MakeSmallProject()
                     basMain.SaveFile(False, Path.Combine(App.WorkFolder, "before-new.calnetix"))
+                    ' Yes to saving, then Cancel in the save dialog, keeps the project.
+                    Dim saving = WhenBoxOpens("CALNETIX", "Yes")
+                    Dim cancelled = WhenBoxOpens("Save As", "Cancel")
+                    App.Main.tlsbtnNew.PerformClick()
+                    Assert.True(saving() And cancelled())
+                    Assert.Equal(1, basMain.Links.List.Count)
                     Dim asked = WhenBoxOpens("CALNETIX", "No")
                     App.Main.tlsbtnNew.PerformClick()
                     Assert.True(asked())

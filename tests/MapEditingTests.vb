@@ -92,14 +92,22 @@ Public Class MapEditingTests
         App.Run(Sub()
                     SmallNetworkInEditView()
                     App.Main.tlsbtnAssessment.PerformClick()
+                    App.Main.tlsbtnLevel1.PerformClick()
                     Click(New Point(2400, 2400))
-                    Dim opened As Boolean = False
+                    Dim lnk As clsLink = basMain.Links.List.Item(0)
+                    lnk.AddAssessment(New clsAssessment With {.OptionNum = basMain.CurrentOptions.CALNETIX_Option, .Level = 1, .Period = 10, .CommentsA = "all day"})
                     App.WhenDialogOpens("frmCopyAssessmentPeriods", Sub(f)
-                                                                         opened = True
-                                                                         f.Close()
+                                                                         App.Find(Of CheckedListBox)(f, "clbModes").SetItemChecked(0, True)
+                                                                         App.Find(Of CheckedListBox)(f, "clbData").SetItemChecked(3, True)
+                                                                         For p As Integer = 0 To 9
+                                                                             App.Find(Of CheckedListBox)(f, "clbPeriods").SetItemChecked(p, True)
+                                                                         Next
+                                                                         App.Find(Of Button)(f, "OK_Button").PerformClick()
                                                                      End Sub)
                     ChooseFromMenu(EmptySpot, App.Main.mnuCopyAssessmentToOtherPeriods)
-                    Assert.True(opened)
+                    ' Level 1 keeps its one assessment, for all periods.
+                    Assert.Equal({10}, lnk.AssessmentList.Cast(Of clsAssessment)().Select(Function(a) a.Period))
+                    App.Main.tlsbtnLevel2.PerformClick()
                     App.Main.tlsbtnModify.PerformClick()
                 End Sub)
     End Sub

@@ -53,8 +53,8 @@ Public Class SelectNetworkTests
                            ' Far Rd lies outside the view of the chosen region.
                            Assert.Equal({"1"}, basMain.Links.List.Select(Function(l) l.Key))
                            Assert.Equal(2, basMain.Intersections.List.Count)
-                           Dim forward = basMain.Links.Item("1").Assessment("100002")
-                           Dim back = basMain.Links.Item("1").Assessment("000002")
+                           Dim forward = basMain.Links.Item("1").Assessment("1|0|0|0|0|2")
+                           Dim back = basMain.Links.Item("1").Assessment("0|0|0|0|0|2")
                            Assert.Equal({"900 veh/h", "C", "400 veh/h", "E"}, {forward.ThruPut, forward.OptionLOS, back.ThruPut, back.OptionLOS})
                        End Sub)
     End Sub
@@ -70,7 +70,7 @@ Public Class SelectNetworkTests
                            Assert.Equal({New Point(1000, -1000), New Point(1000, -1300)}, basMain.Intersections.List.Select(Function(i) i.Location))
                            ' Row 1 arrives at Intersection2 (direction 1), row 2 at Intersection1.
                            Dim lnk As clsLink = basMain.Links.Item("1")
-                           Assert.Equal({"C", "E"}, {lnk.Assessment("100002").OptionLOS, lnk.Assessment("000002").OptionLOS})
+                           Assert.Equal({"C", "E"}, {lnk.Assessment("1|0|0|0|0|2").OptionLOS, lnk.Assessment("0|0|0|0|0|2").OptionLOS})
                        End Sub)
     End Sub
 
@@ -124,7 +124,7 @@ Public Class SelectNetworkTests
                                                        box.Controls.OfType(Of Button)().First().PerformClick()
                                                    End Sub)
                            App.Main.tlsBtnNewSelect.PerformClick()
-                           Assert.Equal("Field name: END_Y not found in CALNETIXNetwork.csv", message)
+                           Assert.Equal("Field name: END_Y not found in NFAnetwork.csv", message)
                            Assert.Equal(0, basMain.Links.List.Count)
                            Assert.False(File.Exists(Path.Combine(ExeFolder, "NFAnetwork.calnetix")))
                        End Sub)

@@ -274,6 +274,11 @@ Public Class ViewTests
                 Assert.Equal(basMain.Config.ModeDesc(0, 1), App.Main.dgvEdit.Rows(0).HeaderCell.Value)
                 Assert.False(App.Main.tlsbtnThruputView.Enabled)
                 Assert.False(App.Main.dgvEdit.Columns("ThruPut").Visible)
+                ' Its assessments are kept apart from operations ones whose numbers run together alike.
+                Dim lnk As clsLink = basMain.Links.List.Item(0)
+                lnk.AddAssessment(New clsAssessment With {.OptionNum = 1, .AssessmentType = 1, .Mode = 0, .Period = 10, .Level = 2})
+                lnk.AddAssessment(New clsAssessment With {.OptionNum = 11, .AssessmentType = 0, .Mode = 1, .Period = 0, .Level = 2})
+                Assert.Equal(2, lnk.AssessmentList.Count)
             End Sub)
     End Sub
 

@@ -88,7 +88,7 @@ Public Class MapEditingTests
     End Sub
 
     <Fact>
-    Public Sub CopyAssessmentToOtherPeriodsOpensFromTheMap()
+    Public Sub CopyAssessmentToOtherPeriodsFromTheMapKeepsLevelOneInPeriod10()
         App.Run(Sub()
                     SmallNetworkInEditView()
                     App.Main.tlsbtnAssessment.PerformClick()

@@ -500,6 +500,7 @@ Module basMain
                     If assess.OptionNum = 1 And assess.Level > 1 Then
                         Dim newAssessment As New clsAssessment
                         newAssessment.OptionNum = 0  ' the key operator to reference option 1 with the new option 0
+                        newAssessment.AssessmentType = assess.AssessmentType
                         newAssessment.CommentsA = assess.CommentsA
                         newAssessment.CommentsB = assess.CommentsB
                         newAssessment.CommentsC = assess.CommentsC

@@ -33,6 +33,9 @@ Public Class StartupTests
                     Using tree As New Bitmap(12, 8)
                         tree.Save(Path.Combine(App.WorkFolder, "tree.bmp"), Imaging.ImageFormat.Bmp)
                     End Using
+                    ' A Liveability option 1 entry and no option 0: its option 0 copy stays Liveability
+                    ' while Operations is shown.
+                    basMain.Links.List.Item(0).AddAssessment(New clsAssessment With {.OptionNum = 1, .AssessmentType = 1, .Mode = 0, .Period = 10, .Level = 2, .CommentsA = "Walkable"})
                     Dim file As String = Path.Combine(App.WorkFolder, "roundtrip.calnetix")
                     basMain.SaveFile(False, file)
                     basMain.ClearAll()
@@ -45,6 +48,7 @@ Public Class StartupTests
                     Assert.Equal("High St", lnk.ID)
                     Assert.Equal(New Point(2700, 2400), lnk.Location2)
                     Assert.Equal("roundtrip", basMain.Project.FileName)
+                    Assert.Equal(1, lnk.AssessmentList.Single(Function(a) a.OptionNum = 0).AssessmentType)
                 End Sub)
     End Sub
 

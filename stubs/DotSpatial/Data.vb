@@ -58,6 +58,8 @@ Namespace Global.DotSpatial.Data
     End Class
 
     Public Class FeatureSet
+        Implements IDisposable
+
         Private Const MaxNameLength As Integer = 10
         Private Const MaxTextLength As Integer = 254
 
@@ -78,6 +80,11 @@ Namespace Global.DotSpatial.Data
         Public Function GetColumns() As DataColumn()
             Return DataTable.Columns.Cast(Of DataColumn)().ToArray()
         End Function
+
+        ''' <summary>Releases the attribute table that holds the features' rows.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+            DataTable.Dispose()
+        End Sub
 
         ''' <summary>Attributes are read together with the shapes, so there is nothing left to fill.</summary>
         Public Sub FillAttributes()

@@ -332,6 +332,7 @@ Module basAssessmentShapefile
 
         ' Passing True overwrites an existing file of the same name.
         inFeatureSet.SaveAs(fileName, True)
+        inShpFile.Dispose()
     End Sub
 
     Private Sub WriteIntersectionShapefile(ByVal outputFolder As String)
@@ -391,6 +392,7 @@ Module basAssessmentShapefile
         Next
 
         inFeatureSet.SaveAs(fileName, True)
+        inShpFile.Dispose()
     End Sub
 
     ''' <summary>
@@ -486,6 +488,7 @@ Module basAssessmentShapefile
         Next
 
         inFeatureSet.SaveAs(fileName, True)
+        inShpFile.Dispose()
     End Sub
 
 End Module

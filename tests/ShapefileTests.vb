@@ -130,12 +130,15 @@ Public Class ShapefileTests
                     Dim roads As String = Path.Combine(App.WorkFolder, "speeds", "speeds.shp")
                     WriteRoads(roads, "SPEED")
                     basMain.CALNETIXNetworkCSVlocation = Path.Combine(App.WorkFolder, "CALNETIXNetwork.csv")
+                    File.WriteAllText(basMain.CALNETIXNetworkCSVlocation, "CALNETIX_ID,ROAD_NAME" & vbCrLf & "1,High St" & vbCrLf)
                     Dim network As String = basCalnetixHelper.GetCalnetixNetworkShapefilePath()
                     File.Delete(Path.ChangeExtension(network, ".dbf"))
                     App.WhenDialogOpens("", Sub(box) box.Close())
 
                     Assert.False(ConvertShapefileNetworkToCsv(roads))
                     Assert.False(File.Exists(Path.ChangeExtension(network, ".dbf")))
+                    ' The current network CSV is left as it was.
+                    Assert.Equal({"CALNETIX_ID,ROAD_NAME", "1,High St"}, File.ReadAllLines(basMain.CALNETIXNetworkCSVlocation))
                 End Sub)
     End Sub
 

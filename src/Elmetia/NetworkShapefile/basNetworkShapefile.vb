@@ -43,6 +43,15 @@ Module basNetworkShapefile
         ' An empty mapping means the file is missing or has only a header; no CSV is written and
         ' False is returned.
         If csvfields.Count > 0 Then
+            For Each column As DataColumn In networkShpDataTable.Columns
+                If Not csvfields.ContainsKey(column.ColumnName) Then
+                    MsgBox("Cannot find field '" & column.ColumnName & "' in mapping file." & Environment.NewLine & Environment.NewLine & "Please check Shapefile field names in field mapping file.", MsgBoxStyle.Critical)
+                    abortImport = True
+                    Exit For
+                End If
+            Next
+        End If
+        If csvfields.Count > 0 AndAlso Not abortImport Then
             ' Write out CSV file
             Using textWriter As IO.TextWriter = New IO.StreamWriter(CALNETIXNetworkCSVlocation)
                 Using csvwriter As CsvHelper.CsvWriter = New CsvHelper.CsvWriter(textWriter)
@@ -50,8 +59,8 @@ Module basNetworkShapefile
                     ' Write header row - NOTE: must be shapefile fields because they go through the Dbase mangling
                     ' Write first row
                     For Each column As DataColumn In networkShpDataTable.Columns
-                        ' Every shapefile column must be mapped. On the first unmapped one, the
-                        ' CSV has already been truncated and holds only part of a header.
+                        ' Every shapefile column must be mapped; this is checked above before the
+                        ' CSV is opened.
                         If csvfields.ContainsKey(column.ColumnName) Then
                             csvwriter.WriteField(csvfields(column.ColumnName))
                         Else
@@ -112,6 +121,7 @@ Module basNetworkShapefile
         Dim filesToMove As String() = Directory.GetFiles(sourceFileDirectory, sourceFileBasename & ".*")
 
         For Each filePath As String In filesToMove
+            If Not String.Equals(Path.GetFileNameWithoutExtension(filePath), sourceFileBasename, StringComparison.OrdinalIgnoreCase) Then Continue For
             shapeFileExtension = Path.GetExtension(filePath)
             ' Each file is renamed to CALNETIXNetwork with its own extension, overwriting the current
             ' network files.
@@ -130,25 +140,28 @@ Module basNetworkShapefile
 
         ' Enter each field into a csv line
         Dim networkFieldParser As New FileIO.TextFieldParser(GetFieldMappingFileName)
-        networkFieldParser.TextFieldType = FileIO.FieldType.Delimited
-        networkFieldParser.Delimiters = {","}
-        Dim networkFieldLine As String()
-        Dim networkFieldShpName As String, networkFieldCsvName As String
+        Try
+            networkFieldParser.TextFieldType = FileIO.FieldType.Delimited
+            networkFieldParser.Delimiters = {","}
+            Dim networkFieldLine As String()
+            Dim networkFieldShpName As String, networkFieldCsvName As String
 
-        ' Skip header row
-        networkFieldParser.ReadLine()
+            ' Skip header row
+            networkFieldParser.ReadLine()
 
-        ' The header row was skipped above. Each later line needs at least two fields, or the
-        ' index lookup throws.
-        While Not networkFieldParser.EndOfData
-            networkFieldLine = networkFieldParser.ReadFields()
-            networkFieldCsvName = networkFieldLine(MAPPING_CSV_COL_NAME_INDEX)
-            networkFieldShpName = networkFieldLine(MAPPING_SHP_COL_NAME_INDEX)
-            ' Keyed by shapefile name, so a shapefile name that appears twice makes Add throw.
-            csvFields.Add(networkFieldShpName, networkFieldCsvName)
-        End While
+            ' The header row was skipped above. Each later line needs at least two fields, or the
+            ' index lookup throws.
+            While Not networkFieldParser.EndOfData
+                networkFieldLine = networkFieldParser.ReadFields()
+                networkFieldCsvName = networkFieldLine(MAPPING_CSV_COL_NAME_INDEX)
+                networkFieldShpName = networkFieldLine(MAPPING_SHP_COL_NAME_INDEX)
+                ' Keyed by shapefile name, so a shapefile name that appears twice makes Add throw.
+                csvFields.Add(networkFieldShpName, networkFieldCsvName)
+            End While
 
-        networkFieldParser.Close()
+        Finally
+            networkFieldParser.Close()
+        End Try
 
         Return csvFields
     End Function

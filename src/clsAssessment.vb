@@ -382,6 +382,12 @@ Public Class clsAssessment
             .BestScore_post = BestScore_post
             .WorstScore_post = WorstScore_post
             .OG = OG
+            .BaseThruPut = BaseThruPut
+            .RelLOS = RelLOS
+            .RPF = RPF
+            .REF = REF
+            .MSF = MSF
+            .PeriodWeighting = PeriodWeighting
         End With
 
         Return myAssmt

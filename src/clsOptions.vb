@@ -484,15 +484,18 @@ Public Class clsOptions
             obj.p_Show.Add(oShow)
         Next
 
-        obj.TopLeft(True) = Me.TopLeft(True)
+        obj.TopLeft(False) = Me.TopLeft(True)
         obj.p_RouteTypeWidth = p_RouteTypeWidth
         obj.p_MinVisDescLinkLen = p_MinVisDescLinkLen
+        obj.p_UnsatisfactoryLOS = p_UnsatisfactoryLOS
+        obj.p_UseBgdShading = p_UseBgdShading
+        obj.p_LinkSelectorLineWidth = p_LinkSelectorLineWidth
 
         Return obj
     End Function
 
     Public Sub Save(ByVal ff As Integer)
-        PrintLine(ff, "TopLeft," & CurrentOptions.TopLeft.X & "," & CurrentOptions.TopLeft.Y & ",")
+        PrintLine(ff, "TopLeft," & Me.TopLeft.X & "," & Me.TopLeft.Y & ",")
         PrintLine(ff, "MiniGraphZoom," & Me.CALNETIX_MiniGraphZoom & ",")
         PrintLine(ff, "RPFWeight," & Me.CALNETIX_RPFWeight & ",")
         ' RelLOS is saved for 1 to 5 only, and Reset sets only those. Slot 0 keeps whatever is in

@@ -126,6 +126,7 @@ Friend Class frmHelp
                     If s.Width > cutoff Then
                         cutoff = s.Width
                     End If
+                    g.Dispose()
 
                 End If
             End If
@@ -317,6 +318,7 @@ Friend Class frmHelp
                         End If
 
                     Next
+                    rtbOneHeading.Dispose()
 
                 Else
 
@@ -328,6 +330,7 @@ Friend Class frmHelp
                     If rtbAllHeadings.Find(p_SearchText, 0, RichTextBoxFinds.WholeWord) >= 0 Then
                         found = True
                     End If
+                    rtbAllHeadings.Dispose()
 
                 End If
             Next afound
@@ -374,7 +377,10 @@ Friend Class frmHelp
                 sp = indx + slen
 
                 'find an end point
-                indx_end = rtb.Find(New Char() {" "c, "."c, vbCr, vbCr, vbCr}, sp)
+                indx_end = rtb.Find(New Char() {" "c, "."c, vbCr, vbLf, vbCr}, sp)
+                If indx_end < 0 Then
+                    indx_end = rtb.TextLength
+                End If
 
                 'find the correct font style
                 rtb.Select(indx_end - 1, 1)

@@ -144,6 +144,7 @@ Partial Public Class frmMain
         ' while this block runs. It is cleared only at the end of this block.
         If dgvEdit.Enabled = True And skip_Check = False Then
         skip_Check = True 'Use this to prevent this event firing twice
+        Try
         Dim r As Integer = dgvEdit.CurrentRow.Index
         ' The copy lets the row's own mode, period and direction be set without changing what the
         ' map shows.
@@ -262,7 +263,9 @@ Partial Public Class frmMain
         Call UpdateTableTotals()
         Call CALNETIX.Draw.basDraw.SummaryTotalGraphs(basMain.CurrentOptions)
         Call CALNETIX.Draw.basDraw.Legend(basMain.CurrentOptions)
+        Finally
         skip_Check = False
+        End Try
         End If
     End Sub
 
@@ -325,8 +328,8 @@ Partial Public Class frmMain
                 frmToolTip.Width = frmToolTip.lblToolTip.Width
                 frmToolTip.Height = frmToolTip.lblToolTip.Height
                 Dim cell As Rectangle = dgvEdit.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, True)
-                frmToolTip.Left = dgvEdit.Left + dgvEdit.Columns(e.ColumnIndex).Width + cell.X
-                frmToolTip.Top = dgvEdit.Top + ToolStrip1.Height + cell.Y
+                frmToolTip.Left = dgvEdit.PointToScreen(cell.Location).X + dgvEdit.Columns(e.ColumnIndex).Width
+                frmToolTip.Top = dgvEdit.PointToScreen(cell.Location).Y
                 frmToolTip.Show()
             Else
                 frmToolTip.Close()

@@ -544,7 +544,7 @@ Partial Public Class frmMain
                     ' page can hold more than 500 rows. For example, 490 counted rows followed by
                     ' an intersection of 24 rows gives 514 rows on page 0, and the next
                     ' intersection starts page 1.
-                    If tableRowCount > 500 Then
+                    If tableRowCount > 500 And assessmentIndex < assessmentKeys.Count - 1 Then
                         tablePageCount += 1
                         tableRowCount = 0
                     End If

@@ -158,20 +158,28 @@ Public Class ViewTests
     <Fact>
     Public Sub TableViewPagesAtAnIntersectionAfter500Rows()
         Run(Sub()
-                ' A chain of 44 more links; with blank rows shown each inner intersection has 12.
+                ' A chain of 41 more links, then 3 more; with blank rows shown each inner intersection has 12.
                 Dim previous As String = basMain.Intersections.List.Item(1).Key
-                For i As Integer = 1 To 44
-                    Dim nextKey As String = basMain.Intersections.Add(New Point(2700 + i * 40, 2400), 35)
-                    basMain.Links.AddTemp(previous, basMain.Intersections.Item(previous).Location)
-                    basMain.Links.AddConfirm(nextKey, basMain.Intersections.Item(nextKey).Location)
-                    previous = nextKey
-                Next
-                basMain.Links.CurrentKey(True) = ""
+                Dim addLinks = Sub(count As Integer)
+                                   For i As Integer = 1 To count
+                                       Dim nextKey As String = basMain.Intersections.Add(New Point(2700 + basMain.Links.List.Count * 40, 2400), 35)
+                                       basMain.Links.AddTemp(previous, basMain.Intersections.Item(previous).Location)
+                                       basMain.Links.AddConfirm(nextKey, basMain.Intersections.Item(nextKey).Location)
+                                       previous = nextKey
+                                   Next
+                                   basMain.Links.CurrentKey(True) = ""
+                               End Sub
+                addLinks(41)
                 App.Main.tabLegendDisplay.SelectedTab = App.Main.tabEdit
                 App.Main.chbHideBlankAssessments.Checked = False
                 Try
                     App.Main.tlsbtnTableView.PerformClick()
                     Dim rows = App.Main.dgvEdit.Rows
+                    ' The last intersection takes the count past 500: there is no later page.
+                    Assert.Equal("Total", rows(rows.Count - 1).Cells(2).Value)
+                    Assert.False(App.Main.btnNextPage.Enabled)
+                    addLinks(3)
+                    App.Main.tlsbtnTableView.PerformClick()
                     Assert.True(App.Main.btnNextPage.Enabled)
                     Assert.NotEqual("Total", rows(rows.Count - 1).Cells(2).Value)
                     App.Main.btnNextPage.PerformClick()

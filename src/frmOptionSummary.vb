@@ -19,7 +19,7 @@ Public Class frmOptionSummary
     Private Sub picTotal_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picTotal.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Right Then
             CurrentOptions.ContextMenuOwner = "OptionSummary_picTotal"
-            cmsNetworkMenu.Show(e.X + Me.Left, e.Y + Me.Top + picTotal.Top + 20)
+            cmsNetworkMenu.Show(e.X + Me.Left + picTotal.Left, e.Y + Me.Top + picTotal.Top + 20)
         End If
     End Sub
 

@@ -611,9 +611,9 @@ Public Class frmReport
             If chbOperatingGapMap.Checked Then WriteText(docApp, "The Operating Gap maps for each time period are given in Appendix C.", 10, 0, 0, Microsoft.Office.Interop.Word.WdUnderline.wdUnderlineNone, Microsoft.Office.Interop.Word.WdLineStyle.wdLineStyleNone, "", Microsoft.Office.Interop.Word.WdParagraphAlignment.wdAlignParagraphLeft, True)
             If chbRUH.Checked Then WriteText(docApp, "The Road Use Hierarchy around the proposed works is given in Appendix D.", 10, 0, 0, Microsoft.Office.Interop.Word.WdUnderline.wdUnderlineNone, Microsoft.Office.Interop.Word.WdLineStyle.wdLineStyleNone, "", Microsoft.Office.Interop.Word.WdParagraphAlignment.wdAlignParagraphLeft, True)
 
-            If chbCommentsA.Checked Then WriteText(docApp, basMain.Project.CommentsAHeader & " and resultant LOS changes for the assessments are given in Appendix E.", 10, 0, 0, Microsoft.Office.Interop.Word.WdUnderline.wdUnderlineNone, Microsoft.Office.Interop.Word.WdLineStyle.wdLineStyleNone, "", Microsoft.Office.Interop.Word.WdParagraphAlignment.wdAlignParagraphLeft, True)
+            If chbCommentsA.Checked Then WriteText(docApp, basMain.Project.CommentsAHeader & " and resultant LOS changes for the assessments are given in Appendix " & If(chbCombineComments.Checked, "F", "E") & ".", 10, 0, 0, Microsoft.Office.Interop.Word.WdUnderline.wdUnderlineNone, Microsoft.Office.Interop.Word.WdLineStyle.wdLineStyleNone, "", Microsoft.Office.Interop.Word.WdParagraphAlignment.wdAlignParagraphLeft, True)
             If chbCommentsB.Checked Then WriteText(docApp, basMain.Project.CommentsBHeader & " and resultant LOS changes for the assessments are given in Appendix F.", 10, 0, 0, Microsoft.Office.Interop.Word.WdUnderline.wdUnderlineNone, Microsoft.Office.Interop.Word.WdLineStyle.wdLineStyleNone, "", Microsoft.Office.Interop.Word.WdParagraphAlignment.wdAlignParagraphLeft, True)
-            If chbCommentsC.Checked Then WriteText(docApp, basMain.Project.CommentsCHeader & " and resultant LOS changes for the assessments are given in Appendix G.", 10, 0, 0, Microsoft.Office.Interop.Word.WdUnderline.wdUnderlineNone, Microsoft.Office.Interop.Word.WdLineStyle.wdLineStyleNone, "", Microsoft.Office.Interop.Word.WdParagraphAlignment.wdAlignParagraphLeft, True)
+            If chbCommentsC.Checked Then WriteText(docApp, basMain.Project.CommentsCHeader & " and resultant LOS changes for the assessments are given in Appendix " & If(chbCombineComments.Checked, "F", "G") & ".", 10, 0, 0, Microsoft.Office.Interop.Word.WdUnderline.wdUnderlineNone, Microsoft.Office.Interop.Word.WdLineStyle.wdLineStyleNone, "", Microsoft.Office.Interop.Word.WdParagraphAlignment.wdAlignParagraphLeft, True)
 
             docApp.Selection.Paragraphs.Outdent() ' End text with a small indent.
 
@@ -945,6 +945,9 @@ Public Class frmReport
 
         ' Report Comments.
         g.Dispose()
+        img.Dispose()
+        pic.Image.Dispose()
+        pic.Dispose()
         Me.Cursor = Cursors.WaitCursor
         Dim commentsAdded As Boolean
 

@@ -105,6 +105,7 @@ Public Class ReportTests
                         For Each title As String In {"APPENDIX A: Assessment Graphs", "APPENDIX B: Assessment Maps", "APPENDIX C: Operating Gap Maps", "APPENDIX D: Road Use Hierarchy Map", "APPENDIX F: CommentsA and CommentsB and CommentsC"}
                             Assert.Contains(vbLf & title & vbLf, text)
                         Next
+                        Assert.Contains("CommentsA and resultant LOS changes for the assessments are given in Appendix F.", text)
                         ' Pastes: title, summary, 2 options x 3 periods of graphs, legend and 6 maps, legend and 3
                         ' operating gap maps, legend and the hierarchy map.
                         Assert.Equal(21, Regex.Matches(text, Regex.Escape("[picture pasted; the clipboard held no image]")).Count)

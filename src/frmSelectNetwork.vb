@@ -65,21 +65,25 @@ Public Class frmSelectNetwork
 
     Private Sub tlsbtnUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnUp.Click
         ' A pan moves 100 screen pixels whatever the zoom. At MapScale 0.5 this is 200 map units.
+        If MapScale = 0 Then Exit Sub
         MapCentre.Y -= CInt(100 / MapScale)
         DrawMap()
     End Sub
 
     Private Sub tlsbtnDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnDown.Click
+        If MapScale = 0 Then Exit Sub
         MapCentre.Y += CInt(100 / MapScale)
         DrawMap()
     End Sub
 
     Private Sub tlsbtnLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnLeft.Click
+        If MapScale = 0 Then Exit Sub
         MapCentre.X -= CInt(100 / MapScale)
         DrawMap()
     End Sub
 
     Private Sub tlsbtnRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnRight.Click
+        If MapScale = 0 Then Exit Sub
         MapCentre.X += CInt(100 / MapScale)
         DrawMap()
     End Sub
@@ -214,7 +218,9 @@ Public Class frmSelectNetwork
         End If
 
         'Set up Graphics
+        Dim OldImage As Image = picMap.Image
         picMap.Image = New Bitmap(picMap.Width, picMap.Height)
+        If OldImage IsNot Nothing Then OldImage.Dispose()
         Display = Graphics.FromImage(picMap.Image)
         Display.Clear(Color.White)
         'Set up the pens
@@ -230,7 +236,9 @@ Public Class frmSelectNetwork
             yo = CInt((rect.Y - MapCentre.Y) * MapScale) + CInt(picMap.Height * 0.5)
             rect = region1Zoom.Item(tlscboRegion1Zoom.SelectedItem.ToString)
             MapSize = rect.Size
-            Display.FillRectangle(New SolidBrush(Color.FromArgb(25, Color.Red)), xo, yo, CInt(MapSize.Width * MapScale), CInt(MapSize.Height * MapScale))
+            Using RegionBrush As New SolidBrush(Color.FromArgb(25, Color.Red))
+                Display.FillRectangle(RegionBrush, xo, yo, CInt(MapSize.Width * MapScale), CInt(MapSize.Height * MapScale))
+            End Using
         End If
 
         If Not IsNothing(tlscboRegion2Zoom.SelectedItem) Then
@@ -240,7 +248,9 @@ Public Class frmSelectNetwork
             yo = CInt((rect.Y - MapCentre.Y) * MapScale) + CInt(picMap.Height * 0.5)
             rect = region2Zoom.Item(tlscboRegion2Zoom.SelectedItem.ToString)
             MapSize = rect.Size
-            Display.FillRectangle(New SolidBrush(Color.FromArgb(25, Color.Red)), xo, yo, CInt(MapSize.Width * MapScale), CInt(MapSize.Height * MapScale))
+            Using RegionBrush As New SolidBrush(Color.FromArgb(25, Color.Red))
+                Display.FillRectangle(RegionBrush, xo, yo, CInt(MapSize.Width * MapScale), CInt(MapSize.Height * MapScale))
+            End Using
         End If
 
         For Each Line In links.List
@@ -265,7 +275,9 @@ Public Class frmSelectNetwork
                         ' gives the key "200,60".
                         StrKey = Int(NumLeft / 100) * 100 & "," & Int(NumTop / 30) * 30
                         If Not LinksPrinted.Contains(StrKey) Then
-                            Display.DrawString(.ID, New Font("Arial", 8), New SolidBrush(Color.CornflowerBlue), NumLeft, NumTop)
+                            Using LabelFont As New Font("Arial", 8), LabelBrush As New SolidBrush(Color.CornflowerBlue)
+                                Display.DrawString(.ID, LabelFont, LabelBrush, NumLeft, NumTop)
+                            End Using
                             LinksPrinted.Add(StrKey)
                         End If
                     End If
@@ -274,9 +286,12 @@ Public Class frmSelectNetwork
         Next
 
         ' The red cross marks MapCentre.
-        Display.DrawLine(New Pen(Color.Red, 2), CInt(picMap.Width / 2 - 10), CInt(picMap.Height / 2), CInt(picMap.Width / 2 + 10), CInt(picMap.Height / 2))
-        Display.DrawLine(New Pen(Color.Red, 2), CInt(picMap.Width / 2), CInt(picMap.Height / 2 - 10), CInt(picMap.Width / 2), CInt(picMap.Height / 2 + 10))
+        Using CrossPen As New Pen(Color.Red, 2)
+            Display.DrawLine(CrossPen, CInt(picMap.Width / 2 - 10), CInt(picMap.Height / 2), CInt(picMap.Width / 2 + 10), CInt(picMap.Height / 2))
+            Display.DrawLine(CrossPen, CInt(picMap.Width / 2), CInt(picMap.Height / 2 - 10), CInt(picMap.Width / 2), CInt(picMap.Height / 2 + 10))
+        End Using
 
+        MapPen.Dispose()
         Display.Dispose()
 
     End Sub

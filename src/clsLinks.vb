@@ -1033,7 +1033,7 @@ Public Class clsLinks
         ' Score types other than 2, 4, 5, 6 and 7 always use the level 2 rules, and the thru-link
         ' check below then sees level 2 as well.
         Select Case options.CurrentTool(True)
-            Case 2, 4, 5, 6, 7
+            Case Tool.Gaps, Tool.Assessment, Tool.PostAssessment, Tool.TableView, Tool.ThruputView
             Case Else
                 level = 2
         End Select
@@ -2024,7 +2024,7 @@ Public Class clsLinks
                 options.CALNETIX_Mode = a.Mode
                 options.CALNETIX_Period = a.Period
                 Dim m As clsAssessment = basMain.Links.Assessment(s1, options)
-                If options.CurrentTool(True) = 5 Then
+                If options.CurrentTool(True) = Tool.PostAssessment Then
                     BestScore += m.BestScore_post
                     WorstScore += m.WorstScore_post
                 Else

@@ -84,7 +84,7 @@ Public Class clsOptions
 
             ' This runs before the new value is stored, so it sees the old tool. Any change away
             ' from tool 0 refreshes all link assessments.
-            If p_CurrentTool = 0 And value <> p_CurrentTool Then
+            If p_CurrentTool = Tool.Modify And value <> p_CurrentTool Then
                 Links.UpdateAllAssessments(-1)
             End If
 

@@ -47,7 +47,7 @@ Partial Public Class frmMain
         If dgvEdit.DefaultCellStyle.Font.Size <> 8 Then dgvEdit.DefaultCellStyle.Font = New Font(dgvEdit.Font.FontFamily, 8)
         ' View 6 is the paged table of every intersection. It scrolls and titles the window with
         ' the option, period and level; other views run without scroll bars.
-        If preferences.CurrentTool = 6 Then
+        If preferences.CurrentTool = Tool.TableView Then
             dgvEdit.ScrollBars = ScrollBars.Both
             Me.Text = "Table View for " & GetOptionDesc(CurrentOptions.CALNETIX_Option)
             Me.Text &= " / " & Config.PeriodList(CurrentOptions.CALNETIX_Period)
@@ -121,7 +121,7 @@ Partial Public Class frmMain
             End If
         End If
 
-        If preferences.CurrentTool = 6 Then
+        If preferences.CurrentTool = Tool.TableView Then
             dgvEdit.TopLeftHeaderCell.Value = ""
         Else
             dgvEdit.TopLeftHeaderCell.Value = basMain.Links.GetApproachDescription(basMain.Links.CurrentKey, basMain.Links.Direction)
@@ -325,7 +325,7 @@ Partial Public Class frmMain
 
             ' Outside table view the grid shows one link. The approach goes in the top-left header
             ' cell and the mode in the row headers, so these descriptive columns are hidden.
-            If preferences.CurrentTool <> 6 Then
+            If preferences.CurrentTool <> Tool.TableView Then
                 dgvEdit.Columns.Item("Intersection").Visible = False
                 dgvEdit.Columns.Item("Period").Visible = False
                 dgvEdit.Columns.Item("Approach").Visible = False
@@ -370,7 +370,7 @@ Partial Public Class frmMain
             End Select
 
             Select Case preferences.CurrentTool
-                Case 5 'post-implementation
+                Case Tool.PostAssessment 'post-implementation
                     dgvEdit.Columns.Item("REF").Visible = False
                     dgvEdit.Columns.Item("RelLOS").Visible = False
                     dgvEdit.Columns.Item("RPF").Visible = False
@@ -379,7 +379,7 @@ Partial Public Class frmMain
                     dgvEdit.Columns.Item("OG").Visible = False
                     dgvEdit.Columns.Item("Worst").Visible = False
                     dgvEdit.Columns.Item("Best").Visible = False
-                Case 4 'assessment
+                Case Tool.Assessment 'assessment
                     dgvEdit.Columns.Item("ImpactPost").Visible = False
                     dgvEdit.Columns.Item("ChangePost").Visible = False
                     dgvEdit.Columns.Item("ConfidencePost").Visible = False
@@ -387,7 +387,7 @@ Partial Public Class frmMain
                     dgvEdit.Columns.Item("RelLOS").Visible = False
                     dgvEdit.Columns.Item("WorstPost").Visible = False
                     dgvEdit.Columns.Item("BestPost").Visible = False
-                Case 2 'gaps
+                Case Tool.Gaps 'gaps
                     dgvEdit.Columns.Item("Impact").Visible = False
                     dgvEdit.Columns.Item("Change").Visible = False
                     dgvEdit.Columns.Item("Confidence").Visible = False
@@ -400,7 +400,7 @@ Partial Public Class frmMain
                     dgvEdit.Columns.Item("LOSPost").Visible = False
                     dgvEdit.Columns.Item("WorstPost").Visible = False
                     dgvEdit.Columns.Item("BestPost").Visible = False
-                Case 7 'thruput
+                Case Tool.ThruputView 'thruput
                     dgvEdit.Columns.Item("Impact").Visible = False
                     dgvEdit.Columns.Item("Change").Visible = False
                     dgvEdit.Columns.Item("Confidence").Visible = False
@@ -436,7 +436,7 @@ Partial Public Class frmMain
 
         ' Rows are built only when the first link key is non-empty, except in table view, which
         ' lists every intersection.
-        If Not Links.CurrentKey = "" Or preferences.CurrentTool = 6 Then
+        If Not Links.CurrentKey = "" Or preferences.CurrentTool = Tool.TableView Then
 
             ' These are parallel lists: entry i of assessmentKeys is read with entry i of
             ' assessmentOptions. A "sub-total" key is paired with an unused clsOptions so the
@@ -444,7 +444,7 @@ Partial Public Class frmMain
             Dim assessmentKeys As New List(Of String)
             Dim assessmentOptions As New List(Of clsOptions)
 
-            If preferences.CurrentTool <> 6 Then 'only add all the modes
+            If preferences.CurrentTool <> Tool.TableView Then 'only add all the modes
                 ' Outside table view there are six entries, one per mode 0 to 5, all for the first
                 ' link in the current direction.
                 For i2 = 0 To 5
@@ -567,7 +567,7 @@ Partial Public Class frmMain
                             doLoop = True
                         End If
                         If chbHideBlankAssessments.Checked = False Then doLoop = True 'otherwise blank rows with only a mode heading show up when there's scrolling
-                        If preferences.CurrentTool <> 6 Then doLoop = True
+                        If preferences.CurrentTool <> Tool.TableView Then doLoop = True
 
                         ' The count is raised before the page test below, so rows on other pages
                         ' are counted too and the page boundaries come out the same whichever page
@@ -581,7 +581,7 @@ Partial Public Class frmMain
                             i2 = dgvEdit.Rows.Add
                             dgvEdit.Rows(i2).Height = 17
 
-                            If preferences.CurrentTool <> 6 Then
+                            If preferences.CurrentTool <> Tool.TableView Then
                                 ' This relies on the rows outside table view being added one per
                                 ' mode, in order 0 to 5, so that row tmpOption.CALNETIX_Mode is the row
                                 ' for that mode. The mode goes into the row header because the
@@ -659,7 +659,7 @@ Partial Public Class frmMain
 
             ' tablePageCount ends as the index of the last page, so the grand total row and the
             ' totals update appear only there. Next stays enabled while a later page exists.
-            If preferences.CurrentTool = 6 Then
+            If preferences.CurrentTool = Tool.TableView Then
 
                 If basMain.CurrentOptions.SelectedTablePage = tablePageCount Then
                     AddTableTotalRow("Total")

@@ -70,7 +70,7 @@ Partial Public Class frmMain
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Call basMain.OpenFile(.FileName, False, False)
                 ' After a file is opened, the view returns to Modify (view 0).
-                basMain.CurrentOptions.CurrentTool = 0
+                basMain.CurrentOptions.CurrentTool = Tool.Modify
             End If
         End With
     End Sub
@@ -98,7 +98,7 @@ Partial Public Class frmMain
 
     Private Sub dgvEdit_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvEdit.CellEnter
         'Force all CELLS THAT HAVE A RESET HEIGHT
-        If basMain.CurrentOptions.CurrentTool = 6 Then
+        If basMain.CurrentOptions.CurrentTool = Tool.TableView Then
             ' Table view (view 6) can hold several rows enlarged for comment editing. Any row
             ' taller than 41 returns to the standard 17.
             Dim dgvRow As DataGridViewRow
@@ -281,7 +281,7 @@ Partial Public Class frmMain
                 Select Case True
                     ' Outside table view the grid normally has no scrollbar. A 100-high row needs
                     ' one, and CellEnter removes it again.
-                    Case basMain.CurrentOptions.CurrentTool <> 6
+                    Case basMain.CurrentOptions.CurrentTool <> Tool.TableView
                         dgvEdit.ScrollBars = Windows.Forms.ScrollBars.Vertical
                 End Select
                 With dgvEdit.Columns("CommentsA")
@@ -299,7 +299,7 @@ Partial Public Class frmMain
             End If
         Else
             dgvEdit.CurrentRow.Height = 17
-            If basMain.CurrentOptions.CurrentTool <> 6 Then
+            If basMain.CurrentOptions.CurrentTool <> Tool.TableView Then
                 dgvEdit.ScrollBars = Windows.Forms.ScrollBars.None
             End If
         End If
@@ -408,7 +408,7 @@ Partial Public Class frmMain
                 If basMain.CurrentOptions.CALNETIX_Type = 0 Then
                     ' Copying to other periods is offered only for type 0, in the Assessment (4)
                     ' or Post Assessment (5) view, with a link selected.
-                    If basMain.CurrentOptions.CurrentTool = 4 Or basMain.CurrentOptions.CurrentTool = 5 Then
+                    If basMain.CurrentOptions.CurrentTool = Tool.Assessment Or basMain.CurrentOptions.CurrentTool = Tool.PostAssessment Then
                         If basMain.Links.CurrentKey <> "" Then
                             mnuCopyAssessmentToOtherPeriods.Enabled = True
                             mnuCopyAssessmentToOtherPeriods.Visible = True
@@ -417,7 +417,7 @@ Partial Public Class frmMain
                 End If
                 Select Case True
                     ' Editing items appear only in Modify view (view 0).
-                    Case basMain.CurrentOptions.CurrentTool = 0
+                    Case basMain.CurrentOptions.CurrentTool = Tool.Modify
                         Dim bAdd As Boolean = True
                         '--------------------------------------------------- Add Feature
                         If basMain.Intersections.SetCurrent(SelectedLoc.X, SelectedLoc.Y) <> "" Then bAdd = False
@@ -524,29 +524,27 @@ Partial Public Class frmMain
 
 #Region "CALNETIX View Toolbar" '===========================================================================================================
     Private Sub tlsbtnAssessment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnAssessment.Click
-        ' View (basMain.Tool) values set by these buttons: 0 Modify, 2 Gaps, 4 Assessment, 5 Post Assessment, 6
-        ' Table, 7 Thruput.
-        basMain.CurrentOptions.CurrentTool = 4
+        basMain.CurrentOptions.CurrentTool = Tool.Assessment
     End Sub
 
     Private Sub tlsbtnPostAssessment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnPostAssessment.Click
-        basMain.CurrentOptions.CurrentTool = 5
+        basMain.CurrentOptions.CurrentTool = Tool.PostAssessment
     End Sub
 
     Private Sub tlsbtnGaps_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnGaps.Click
-        basMain.CurrentOptions.CurrentTool = 2
+        basMain.CurrentOptions.CurrentTool = Tool.Gaps
     End Sub
 
     Private Sub tlsbtnModify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnModify.Click
-        basMain.CurrentOptions.CurrentTool = 0
+        basMain.CurrentOptions.CurrentTool = Tool.Modify
     End Sub
 
     Private Sub tlsbtnTableView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnTableView.Click
-        basMain.CurrentOptions.CurrentTool = 6
+        basMain.CurrentOptions.CurrentTool = Tool.TableView
     End Sub
 
     Private Sub tlsbtnThruputView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnThruputView.Click
-        basMain.CurrentOptions.CurrentTool = 7
+        basMain.CurrentOptions.CurrentTool = Tool.ThruputView
     End Sub
 
     Private Sub tlsbtnUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsbtnUndo.Click

@@ -80,7 +80,7 @@ Public Class frmReport
         showReport = CurrentOptions.Clone()
 
         'set the report to draw LoS
-        showReport.CurrentTool(False) = 4
+        showReport.CurrentTool(False) = Tool.Assessment
         'set default to ignore top left legend positions 
         showReport.IgnoreTopLeft = True
 
@@ -578,7 +578,7 @@ Public Class frmReport
             If radPostImplementation.Checked Then
                 ' Draw mode 5 draws the post-implementation result and 4 draws the estimate. It
                 ' must go back to 4 afterwards, because the graph and map loops start from mode 4.
-                showReport.CurrentTool(False) = 5
+                showReport.CurrentTool(False) = Tool.PostAssessment
                 docApp.Selection.TypeText(vbTab)
 
                 'draw results
@@ -591,7 +591,7 @@ Public Class frmReport
                 End If
 
                 docApp.Selection.Paste()
-                showReport.CurrentTool(False) = 4
+                showReport.CurrentTool(False) = Tool.Assessment
             End If
 
 
@@ -692,7 +692,7 @@ Public Class frmReport
                             If j = 2 Then
                                 ' draw baseline summary and carry round to second graph if in post-implementation mode
                                 If radPostImplementation.Checked Then
-                                    showReport.CurrentTool(False) = 5
+                                    showReport.CurrentTool(False) = Tool.PostAssessment
                                 Else
                                     Exit For
                                 End If
@@ -719,7 +719,7 @@ Public Class frmReport
                         lblProgress.Refresh()
                         ' Resetting to 4 makes the next period's first pass draw the estimate
                         ' again.
-                        showReport.CurrentTool(False) = 4
+                        showReport.CurrentTool(False) = Tool.Assessment
 
                     Next i
 
@@ -788,10 +788,10 @@ Public Class frmReport
 
             ' Post-implementation maps show only the mode 5 drawing, not the estimate beside it.
             If radPostImplementation.Checked Then
-                showReport.CurrentTool(False) = 5
+                showReport.CurrentTool(False) = Tool.PostAssessment
             Else
 
-                showReport.CurrentTool(False) = 4
+                showReport.CurrentTool(False) = Tool.Assessment
             End If
 
 
@@ -857,7 +857,7 @@ Public Class frmReport
         ' Operating gap maps.
         If chbOperatingGapMap.Checked And showReport.CALNETIX_Level = 2 Then
 
-            showReport.CurrentTool(False) = 2
+            showReport.CurrentTool(False) = Tool.Gaps
             docApp.Selection.InsertBreak(Microsoft.Office.Interop.Word.WdBreakType.wdPageBreak)
             WriteText(docApp, "APPENDIX C: Operating Gap Maps", 10, 0, 0, Microsoft.Office.Interop.Word.WdUnderline.wdUnderlineNone, Microsoft.Office.Interop.Word.WdLineStyle.wdLineStyleNone, "Heading 3", Microsoft.Office.Interop.Word.WdParagraphAlignment.wdAlignParagraphLeft, True)
 
@@ -899,7 +899,7 @@ Public Class frmReport
 
             Next i
 
-            showReport.CurrentTool(False) = 4
+            showReport.CurrentTool(False) = Tool.Assessment
 
         End If
 
@@ -928,7 +928,7 @@ Public Class frmReport
 
             ' The hierarchy map is drawn once, with whatever option and period the earlier
             ' sections left in showReport. Draw mode is not reset afterwards.
-            showReport.CurrentTool(False) = 0
+            showReport.CurrentTool(False) = Tool.Modify
             basDraw.Main(pic, showReport)
 
             ' copy resized bitmap to g image

@@ -24,7 +24,7 @@ Public Class clsAssessment
     Private p_CommentsA As String = ""
     Private p_CommentsB As String = ""
     Private p_CommentsC As String = ""
-    Private p_Obj As String
+    Private p_RelLOS As String
     Private p_RPF, p_REF, p_MSF, p_PeriodWeighting As Single
     Private p_WorstScore As Single
     Private p_BestScore As Single
@@ -306,10 +306,10 @@ Public Class clsAssessment
 
     Public Property RelLOS() As String
         Get
-            RelLOS = p_Obj
+            RelLOS = p_RelLOS
         End Get
         Set(value As String)
-            p_Obj = value
+            p_RelLOS = value
         End Set
     End Property
     Public Property RPF() As Single

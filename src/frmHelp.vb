@@ -377,7 +377,7 @@ Friend Class frmHelp
                 sp = indx + slen
 
                 'find an end point
-                indx_end = rtb.Find(New Char() {" "c, "."c, vbCr, vbLf, vbCr}, sp)
+                indx_end = rtb.Find(New Char() {" "c, "."c, vbCr, vbLf}, sp)
                 If indx_end < 0 Then
                     indx_end = rtb.TextLength
                 End If

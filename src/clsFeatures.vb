@@ -242,10 +242,10 @@ Public Class clsFeatures
                 Dim f As New clsFeature
                 ' A feature is kept unless the line contains "Used,False".
                 Dim used As Boolean = True
-                For i As Integer = 1 To c.Length - 1
-                    ' Every token is tested as a name, including value tokens. The trailing comma
-                    ' written by Save leaves an empty last token, so a name is not the final
-                    ' element.
+                For i As Integer = 1 To c.Length - 1 Step 2
+                    ' Tokens come in name, value pairs, so only the names are tested and a value
+                    ' that equals a name is not read as one. The trailing comma written by Save
+                    ' leaves an empty last token, so a name is not the final element.
                     Select Case c(i)
                         Case ("Used")
                             used = CBool(c(i + 1))

@@ -644,6 +644,7 @@ Public Class clsLinks
                     s += "BaseThruPut," + assess.BaseThruPut + ","
                     s += "LOSChange," + assess.LOSChange + ","
                     s += "Confidence," + assess.Confidence + ","
+                    s += "BaseLOS," + assess.BaseLOS + ","
                     s += "OptionLOS," + assess.OptionLOS + ","
                     s += "LOSChangePost," + assess.LOSChange_post + ","
                     s += "ConfidencePost," + assess.Confidence_post + ","

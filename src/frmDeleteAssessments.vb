@@ -163,16 +163,13 @@ Public Class frmDeleteAssessments
             'this is done after all assessments are deleted to cover case where option is used multiple times but maybe only
             'one assement is deleted, then don't delete the option
             For Each Index As Integer In clbOptions.CheckedIndices
-                ' Only assessments at the checked levels are counted, across all types and
-                ' periods. With no level checked nothing is deleted above, yet every checked
-                ' option counts zero here and is cleared.
+                ' Every assessment left for the option is counted, at all levels, types and
+                ' periods.
                 Dim OptionCount As Integer = 0
                 For Each Link In basMain.Links.List
                     For Each Assessment1 In basMain.Links.Item(Link.Key).AssessmentList
                         If Assessment1.OptionNum = Index Then
-                            If Levels.Contains(Assessment1.Level) Then
-                                OptionCount = OptionCount + 1
-                            End If
+                            OptionCount = OptionCount + 1
                         End If
                     Next
                 Next

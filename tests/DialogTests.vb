@@ -194,6 +194,24 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub DeletingAtALevelTheOptionHasNoneAtKeepsItsName()
+        App.Run(Sub()
+                    MakeSmallProject()
+                    App.WhenDialogOpens("frmDeleteAssessments", Sub(del)
+                                            App.Find(Of CheckedListBox)(del, "clbAssessTypes").SetItemChecked(0, True)
+                                            App.Find(Of CheckedListBox)(del, "clbOptions").SetItemChecked(1, True)
+                                            App.Find(Of CheckBox)(del, "chbLevel1").Checked = True
+                                            App.Find(Of CheckedListBox)(del, "clbPeriods").SetItemChecked(0, True)
+                                            WhenBoxOpens("CALNETIX", "Yes")
+                                            App.Find(Of Button)(del, "OK_Button").PerformClick()
+                                        End Sub)
+                    App.Main.tlsbtnDeleteAssessments.PerformClick()
+                    Assert.Equal(2, Assessments(1).Count)
+                    Assert.Equal("Widening", basMain.Project.Options(1))
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub WrongPasswordKeepsTheProtectedTabsClosed()
         App.Run(Sub()
                     Dim shownTab As Integer = -1

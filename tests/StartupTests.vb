@@ -30,18 +30,20 @@ Public Class StartupTests
                     MakeSmallNetwork()
                     basMain.Features.Add(New Point(2500, 2550))
                     basMain.Features.Item(basMain.Features.CurrentKey).graphicfile = "tree.bmp"
+                    basMain.Features.Item(basMain.Features.CurrentKey).ID = "Width"
                     Using tree As New Bitmap(12, 8)
                         tree.Save(Path.Combine(App.WorkFolder, "tree.bmp"), Imaging.ImageFormat.Bmp)
                     End Using
                     ' A Liveability option 1 entry and no option 0: its option 0 copy stays Liveability
                     ' while Operations is shown.
-                    basMain.Links.List.Item(0).AddAssessment(New clsAssessment With {.OptionNum = 1, .AssessmentType = 1, .Mode = 0, .Period = 10, .Level = 2, .CommentsA = "Walkable"})
+                    basMain.Links.List.Item(0).AddAssessment(New clsAssessment With {.OptionNum = 1, .AssessmentType = 1, .Mode = 0, .Period = 10, .Level = 2, .CommentsA = "Walkable", .BaseLOS = "C"})
                     Dim file As String = Path.Combine(App.WorkFolder, "roundtrip.calnetix")
                     basMain.SaveFile(False, file)
                     basMain.ClearAll()
                     Assert.Equal(0, basMain.Links.List.Count)
                     basMain.OpenFile(file)
                     Assert.Equal(New Size(12, 8), basMain.Features.List.Item(0).graphic.Size)
+                    Assert.Equal("Width", basMain.Features.List.Item(0).ID)
                     Assert.Equal(10, App.Main.clbPeriodHide.Items.Count)
                     Assert.Equal(2, basMain.Intersections.List.Count)
                     Dim lnk As clsLink = basMain.Links.List.Item(0)
@@ -49,6 +51,12 @@ Public Class StartupTests
                     Assert.Equal(New Point(2700, 2400), lnk.Location2)
                     Assert.Equal("roundtrip", basMain.Project.FileName)
                     Assert.Equal(1, lnk.AssessmentList.Single(Function(a) a.OptionNum = 0).AssessmentType)
+                    ' With Liveability shown, the option's base LOS is not taken from option 0.
+                    basMain.CurrentOptions.CALNETIX_Type = 1
+                    basMain.SaveFile(False, file)
+                    basMain.OpenFile(file)
+                    basMain.CurrentOptions.CALNETIX_Type = 0
+                    Assert.Equal("C", basMain.Links.List.Item(0).AssessmentList.Single(Function(a) a.OptionNum = 1).BaseLOS)
                 End Sub)
     End Sub
 

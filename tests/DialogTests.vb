@@ -149,19 +149,31 @@ Public Class DialogTests
                 End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Deletes option 1's Operations assessments for the first period at one level through the
+    ''' Delete Assessments dialog, leaving the data boxes named in kept unchecked.
+    ''' </summary>
+    Private Shared Sub DeleteOption1(ByVal level As Integer, ParamArray kept() As String)
+        App.WhenDialogOpens("frmDeleteAssessments", Sub(del)
+                                App.Find(Of CheckedListBox)(del, "clbAssessTypes").SetItemChecked(0, True)
+                                App.Find(Of CheckedListBox)(del, "clbOptions").SetItemChecked(1, True)
+                                App.Find(Of CheckBox)(del, "chbLevel1").Checked = (level = 1)
+                                App.Find(Of CheckBox)(del, "chbLevel2").Checked = (level = 2)
+                                App.Find(Of CheckedListBox)(del, "clbPeriods").SetItemChecked(0, True)
+                                For Each box In kept
+                                    App.Find(Of CheckBox)(del, box).Checked = False
+                                Next
+                                WhenBoxOpens("CALNETIX", "Yes")
+                                App.Find(Of Button)(del, "OK_Button").PerformClick()
+                            End Sub)
+        App.Main.tlsbtnDeleteAssessments.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub DeleteAssessmentsRemovesAnOptionAndItsName()
         App.Run(Sub()
                     MakeSmallProject()
-                    App.WhenDialogOpens("frmDeleteAssessments", Sub(del)
-                                            App.Find(Of CheckedListBox)(del, "clbAssessTypes").SetItemChecked(0, True)
-                                            App.Find(Of CheckedListBox)(del, "clbOptions").SetItemChecked(1, True)
-                                            App.Find(Of CheckBox)(del, "chbLevel2").Checked = True
-                                            App.Find(Of CheckedListBox)(del, "clbPeriods").SetItemChecked(0, True)
-                                            WhenBoxOpens("CALNETIX", "Yes")
-                                            App.Find(Of Button)(del, "OK_Button").PerformClick()
-                                        End Sub)
-                    App.Main.tlsbtnDeleteAssessments.PerformClick()
+                    DeleteOption1(2)
                     Assert.Empty(Assessments(1))
                     Assert.Equal(2, Assessments(0).Count)
                     Assert.Equal("", basMain.Project.Options(1))
@@ -173,18 +185,7 @@ Public Class DialogTests
     Public Sub DeletingSomeDataKeepsTheAssessmentsAndTheOptionName()
         App.Run(Sub()
                     MakeSmallProject()
-                    App.WhenDialogOpens("frmDeleteAssessments", Sub(del)
-                                            App.Find(Of CheckedListBox)(del, "clbAssessTypes").SetItemChecked(0, True)
-                                            App.Find(Of CheckedListBox)(del, "clbOptions").SetItemChecked(1, True)
-                                            App.Find(Of CheckBox)(del, "chbLevel2").Checked = True
-                                            App.Find(Of CheckedListBox)(del, "clbPeriods").SetItemChecked(0, True)
-                                            For Each kept In {"chbThruput", "chbLOS", "chbAssessment", "chbAssessmentPost"}
-                                                App.Find(Of CheckBox)(del, kept).Checked = False
-                                            Next
-                                            WhenBoxOpens("CALNETIX", "Yes")
-                                            App.Find(Of Button)(del, "OK_Button").PerformClick()
-                                        End Sub)
-                    App.Main.tlsbtnDeleteAssessments.PerformClick()
+                    DeleteOption1(2, "chbThruput", "chbLOS", "chbAssessment", "chbAssessmentPost")
                     Dim left = Assessments(1)
                     Assert.Equal(2, left.Count)
                     Assert.All(left, Sub(a) Assert.Equal("", a.CommentsA))
@@ -197,15 +198,7 @@ Public Class DialogTests
     Public Sub DeletingAtALevelTheOptionHasNoneAtKeepsItsName()
         App.Run(Sub()
                     MakeSmallProject()
-                    App.WhenDialogOpens("frmDeleteAssessments", Sub(del)
-                                            App.Find(Of CheckedListBox)(del, "clbAssessTypes").SetItemChecked(0, True)
-                                            App.Find(Of CheckedListBox)(del, "clbOptions").SetItemChecked(1, True)
-                                            App.Find(Of CheckBox)(del, "chbLevel1").Checked = True
-                                            App.Find(Of CheckedListBox)(del, "clbPeriods").SetItemChecked(0, True)
-                                            WhenBoxOpens("CALNETIX", "Yes")
-                                            App.Find(Of Button)(del, "OK_Button").PerformClick()
-                                        End Sub)
-                    App.Main.tlsbtnDeleteAssessments.PerformClick()
+                    DeleteOption1(1)
                     Assert.Equal(2, Assessments(1).Count)
                     Assert.Equal("Widening", basMain.Project.Options(1))
                 End Sub)
